@@ -1,0 +1,105 @@
+Option Compare Text
+Imports System.Threading
+Imports System.Web
+
+''' <summary>
+''' CrawlerCount is the last index of OpenSessions, not the number of sessions: three sessions give
+''' 2, and no array gives -1.
+''' </summary>
+Public Class SessionCollection
+	Public OpenSessions() As SessionCollectionType
+	Public ReadOnly Property CrawlerCount() As Short
+		Get
+			Dim intRetVal As Short
+
+			If IsNothing(OpenSessions) = False Then
+				intRetVal = UBound(OpenSessions)
+			Else
+				intRetVal = -1
+			End If
+
+			Return intRetVal
+
+		End Get
+	End Property
+	Public Sub SStop(ByVal SessionName As String, Optional ByVal all As Boolean = True)
+		Dim frmBusy As New Busy
+		frmBusy.Show()
+		frmBusy.Caption.Text = "Shutting Down " & SessionName
+		Dim DTtimeStarted As Date
+		Dim strTimeLimit As TimeSpan
+		Dim intCounter As Short
+		Dim IIntCounter As Short
+		Dim ereroFromThread As Exception
+
+		Try
+			For intCounter = 0 To UBound(OpenSessions)
+				' Option Compare Text makes this match ignore case.
+				If OpenSessions(intCounter).SessionName = SessionName Then
+					For IIntCounter = 0 To UBound(OpenSessions(intCounter).WebCrawlers)
+
+						If IsNothing(OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler) = False Then
+
+							OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.StopCrawl()
+
+							'Exit the loop when the crawler is stopped or when the time limit is expired
+							DTtimeStarted = Now()
+							' Polls until the crawler reports stopped or 45 seconds pass. DoEvents
+							' keeps the busy window responsive meanwhile.
+							Do While OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.IsStopped = False
+								strTimeLimit = Now.Subtract(DTtimeStarted)
+								If strTimeLimit.Seconds >= 45 Then
+									Exit Do
+								End If
+								Application.DoEvents()
+
+							Loop
+
+							' The worker counts drop even when the wait timed out.
+							OpenSessions(intCounter).Workers -= 1
+							OpenSessions(intCounter).WebCrawlers(IIntCounter).ItsThread.Abort()
+
+							PublicDeclares.SessionInstanceCount(SessionName) = PublicDeclares.SessionInstanceCount(SessionName) - 1
+
+							' With all False, only the first crawler of each matching session is
+							' stopped.
+							If all = False Then
+								Exit For
+							End If
+						End If
+					Next
+				End If
+
+			Next
+
+		Catch ereroFromThread
+		Finally
+			' The busy window always closes, even after an error.
+			frmBusy.Close()
+			frmBusy = Nothing
+		End Try
+
+	End Sub
+	Public Function GetStatus(ByVal SessionName As String, ByVal WORKER As Integer) As String
+		Dim strRetVal As String = ""
+		Dim intCounter As Short
+		For intCounter = 0 To UBound(OpenSessions)
+			' If several sessions share the name, the last one's status is returned. If none
+			' match, the result is "".
+			If OpenSessions(intCounter).SessionName = SessionName Then
+				strRetVal = OpenSessions(intCounter).WebCrawlers(WORKER).WebCrawler.Status
+			End If
+		Next
+		Return strRetVal
+	End Function
+	Public Structure SessionCollectionType
+		Dim SessionName As String
+		Dim StartTime As Date
+		Dim Workers As Short
+		Dim WebCrawlers() As WebCrawlersType
+	End Structure
+	Public Structure WebCrawlersType
+		Dim WebCrawler As Crawler
+		Dim ItsThread As Thread
+	End Structure
+End Class
