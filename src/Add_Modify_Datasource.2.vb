@@ -185,7 +185,7 @@ Partial Public Class Add_Modify_Datasource
                 SessionManager.AddSession(c_Session)
 
                 'Create a working directory for this session
-                MkDir(Application.StartupPath & "\Queues\" & c_Session.Name)
+                System.IO.Directory.CreateDirectory(Application.StartupPath & "\Queues\" & c_Session.Name)
 
                 'Create the Master Queue database
                 CreateDataStore(c_Session)

@@ -1557,6 +1557,12 @@ NextItemLoopAquire:
     ''' Freewill follows any link. Site_Restricted keeps links whose host contains a host from
     ''' SiteList. Page_Restricted collects no links.
     ''' </summary>
+    ''' <summary>
+    ''' What CheckEXT must return for an address to be downloaded or queued.
+    ''' </summary>
+    Public Enum C_URL_Valid_Type
+        OK = FileType.WebPage
+    End Enum
     Public Enum C_Mode
         Freewill = 0
         Site_Restricted = 1

@@ -35,7 +35,7 @@ Public Class CrawlerOptions
                     Case "TagFilter"
                         ' A repeated TagFilter value makes Hashtable.Add throw, and the remaining
                         ' settings are then not read.
-                        LinkFilter.Add(xE.InnerText, xE.Attributes.Item("Attribute").InnerText)
+                        LinkFilter.Add(xE.InnerText, xE.Attributes("Attribute").InnerText)
                     Case "IRTO"
                         Me.InternetResourceTimeout = CInt(xE.InnerText)
                     Case "SleepTime"

@@ -110,5 +110,11 @@ Public Class CrawlerSession
         IpDiscovery = 0
         URLEntryPoint = 1
     End Enum
+    ''' <summary>
+    ''' A host's Status in the master queue; New is the value MarkQueue writes for an open host.
+    ''' </summary>
+    Public Enum enum_Status
+        [New] = 0
+    End Enum
 
 End Class

@@ -105,7 +105,7 @@ Public Class ErrorLOG
             SLVI.Text = xET.Item("Stack").InnerText
             LVI.SubItems.Add(SLVI)
             SLVI = New ListViewItem.ListViewSubItem
-            SLVI.Text = xET.Attributes.Item("Date").InnerText
+            SLVI.Text = xET.Attributes("Date").InnerText
             LVI.SubItems.Add(SLVI)
             LV1.Items.Add(LVI)
         Next

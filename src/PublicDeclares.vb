@@ -69,9 +69,9 @@ Module PublicDeclares
     End Sub
     Public Function GetEvalDays() As Int16
         Dim RVal As String = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\BRIVATIX", "EFT", "NA")
-        ' GetValue returns Nothing only when the key itself is absent, so a first run stores the
-        ' current time and grants 15 days.
-        If IsNothing(RVal) Then
+        ' GetValue returns Nothing when the key is absent on Windows and the default "NA" on Mono;
+        ' either way a first run stores the current time and grants 15 days.
+        If IsNothing(RVal) OrElse RVal = "NA" Then
             My.Computer.Registry.CurrentUser.CreateSubKey("BRIVATIX")
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\BRIVATIX", "EFT", Now)
             Return 15

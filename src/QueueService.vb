@@ -351,7 +351,7 @@ reget:
             If Not IsNothing(xNode) Then
                 ' The mark is written as its number: Open 0, Closed 1, Banned 2. The file is saved
                 ' even when the host is not found.
-                xNode.Attributes.Item("Status").InnerXml = Mark
+                xNode.Attributes("Status").InnerXml = Mark
                 xRoot.ReplaceChild(xNode, xNode)
             End If
             qDoc.Save(Application.StartupPath & "\Queues\" & WorkingDirectory & "\MasterQueue.Xml")

@@ -22,6 +22,40 @@ Public Class SessionCollection
 
 		End Get
 	End Property
+	''' <summary>
+	''' Starts one more worker for the session on its own thread; a session that is not open yet
+	''' gets a new entry with its start time.
+	''' </summary>
+	Public Sub Start(ByVal SessionName As String)
+		Dim intCounter As Short
+		Dim NewWorker As WebCrawlersType
+
+		NewWorker.WebCrawler = New Crawler
+		NewWorker.WebCrawler.Session = Sess_Mgr.GetSession(SessionName)
+		NewWorker.ItsThread = New Thread(AddressOf NewWorker.WebCrawler.Crawl)
+		NewWorker.ItsThread.Priority = COptions.ThreadPriority
+
+		For intCounter = 0 To CrawlerCount
+			If OpenSessions(intCounter).SessionName = SessionName Then Exit For
+		Next
+		If intCounter > CrawlerCount Then
+			ReDim Preserve OpenSessions(intCounter)
+			OpenSessions(intCounter).SessionName = SessionName
+			OpenSessions(intCounter).StartTime = Now
+		End If
+
+		With OpenSessions(intCounter)
+			If IsNothing(.WebCrawlers) Then
+				ReDim .WebCrawlers(0)
+			Else
+				ReDim Preserve .WebCrawlers(UBound(.WebCrawlers) + 1)
+			End If
+			.WebCrawlers(UBound(.WebCrawlers)) = NewWorker
+			.Workers += 1
+		End With
+
+		NewWorker.ItsThread.Start()
+	End Sub
 	Public Sub SStop(ByVal SessionName As String, Optional ByVal all As Boolean = True)
 		Dim frmBusy As New Busy
 		frmBusy.Show()

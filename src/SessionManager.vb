@@ -18,7 +18,7 @@ Public Class SessionManager
         Dim attrib As XmlAttribute
         Dim xmldoc As New XmlDocument
         ' The file must already exist and parse, with a root element; Load throws otherwise.
-        xmldoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmldoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         Dim sess As XmlElement
 
@@ -283,7 +283,7 @@ Public Class SessionManager
         ' New sessions go under the document root. Every lookup uses //Sessions/Session, so the
         ' root must be named Sessions for an added session to be found again.
         xmldoc.DocumentElement.AppendChild(sess)
-        xmldoc.Save(Application.StartupPath & "\data\Sessions.xml")
+        xmldoc.Save(Application.StartupPath & "\Data\Sessions.xml")
     End Function
     ''' <summary>
     ''' Rewrites an existing Session element in place from s_Session, looked up by s_Session.Name.
@@ -298,7 +298,7 @@ Public Class SessionManager
             NewName = s_Session.Name
         End If
 
-        xmldoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmldoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         Dim parent As XmlElement = xmldoc.DocumentElement
         ' The session must already exist. Otherwise sess is Nothing and RemoveAll throws. A name
@@ -557,7 +557,7 @@ Public Class SessionManager
 
         End With
         parent.ReplaceChild(sess, sess)
-        xmldoc.Save(Application.StartupPath & "\data\Sessions.xml")
+        xmldoc.Save(Application.StartupPath & "\Data\Sessions.xml")
     End Function
     ''' <summary>
     ''' Rebuilds a CrawlerSession from its stored element. The name must exist, or sess is Nothing
@@ -570,7 +570,7 @@ Public Class SessionManager
         Dim xnodelist As XmlNodeList
         Dim parent As XmlElement
         Dim sess As XmlNode
-        xmlDoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmlDoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         parent = xmlDoc.DocumentElement
         ' XPath string equality is case-sensitive. Option Compare Text does not apply to it, so
@@ -668,7 +668,7 @@ Public Class SessionManager
         Dim xmlDoc As New XmlDocument
         Dim parent As XmlElement
         Dim sess As XmlElement
-        xmlDoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmlDoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         parent = xmlDoc.DocumentElement
         Console.WriteLine(Tools.XmlEncode(SessionName))
@@ -692,7 +692,7 @@ Public Class SessionManager
         Dim xNode As XmlNode
         Dim Sessions As New Collection
 
-        xmlDoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmlDoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         Dim parent As XmlElement = xmlDoc.DocumentElement
         xNodeList = (parent.SelectNodes("//Sessions/Session"))
@@ -713,7 +713,7 @@ Public Class SessionManager
         Dim xmlDoc As New XmlDocument
         Dim parent As XmlElement
         Dim sess As XmlElement
-        xmlDoc.Load(Application.StartupPath & "\data\Sessions.xml")
+        xmlDoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         parent = xmlDoc.DocumentElement
         sess = CType(parent.SelectSingleNode("//Sessions/Session[@Name = '" & SessionName & "']"), XmlElement)
@@ -725,7 +725,7 @@ Public Class SessionManager
         End If
 
         parent.RemoveChild(sess)
-        xmlDoc.Save(Application.StartupPath & "\data\Sessions.xml")
+        xmlDoc.Save(Application.StartupPath & "\Data\Sessions.xml")
 
         RemoveSession = True
     End Function

@@ -420,7 +420,7 @@ Module Tools
         Dim nodeList As XmlNodeList
         Dim theNode As XmlNode
         Try
-            m_X.Load(Application.StartupPath + "\data\DBINFO.XML")
+            m_X.Load(Application.StartupPath + "\Data\DBINFO.XML")
             r = m_X.DocumentElement
             nodeList = r.SelectNodes("//INFO/DATABASEINFO")
 
@@ -448,7 +448,7 @@ Module Tools
         Dim r As XmlElement
         Dim node As XmlNode
         Try
-            m_X.Load(Application.StartupPath + "\data\DBINFO.XML")
+            m_X.Load(Application.StartupPath + "\Data\DBINFO.XML")
             r = m_X.DocumentElement
             node = r.SelectSingleNode("//INFO/DATABASEINFO[@NAME = '" & Name & "']")
 
@@ -472,7 +472,7 @@ Module Tools
         Dim n As XmlNode
         Dim mX As XmlAttribute
         Try
-            m_X.Load(Application.StartupPath + "\data\DBINFO.XML")
+            m_X.Load(Application.StartupPath + "\Data\DBINFO.XML")
 
             n = m_X.CreateElement("DATABASEINFO")
             mX = m_X.CreateAttribute("NAME")

@@ -1,0 +1,78 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Puts the program's data files back to their shipped, empty state and builds sessions the way
+''' the wizard does.
+''' </summary>
+Module TestData
+    Public Function Reset()
+        File.WriteAllText(Application.StartupPath & "/Data/Sessions.xml", "<Sessions></Sessions>")
+        File.WriteAllText(Application.StartupPath & "/Data/SiteTemplate.xml", "<SiteTemplates></SiteTemplates>")
+        File.WriteAllText(Application.StartupPath & "/Data/banlist.xml", "<BanList></BanList>")
+        File.WriteAllText(Application.StartupPath & "/Data/ErrorLog.XML", "<Errors></Errors>")
+        If Directory.Exists(Application.StartupPath & "/Queues") Then Directory.Delete(Application.StartupPath & "/Queues", True)
+        Sess_Mgr = New SessionManager
+        COptions.LoadOptions()
+        COptions.ThreadTimeoutInterval = 0
+        Tools.LoadBanList()
+        OpenInstances = New SessionCollection
+        GStats = New stats
+        SessionInstanceCount.Clear()
+        IPLIST.Clear()
+        Hits.Clear()
+        ImageHits.Clear()
+        EmailHits.Clear()
+        xDs = New XmlDataService
+    End Function
+
+    ''' <summary>
+    ''' A session stored in XML under a fresh folder, saved and queued as the wizard's Finish does.
+    ''' </summary>
+    Public Function SaveSession(ByVal Name As String, ByVal ParamArray Sites() As String) As CrawlerSession
+        Dim S As New CrawlerSession
+        S.Name = Name
+        S.CrawlerMode = CrawlerSession.enum_CrawlerMode.Freewill
+        S.FreewillMode = CrawlerSession.enum_FreewillMode.URLEntryPoint
+        For Each Site As String In Sites
+            S.SiteList.Add(Site)
+        Next
+        S.StartIP = "..."
+        S.EndIP = "..."
+        S.Workers = 1
+        S.DownloadSizeLimit = 100
+        S.DataService.DataServiceProvider = Database_Settings.enum_DataBaseType.XML
+        S.DataService.StorageFolder = Path.Combine(Path.GetTempPath(), "selraro-" & Name & "-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(S.DataService.StorageFolder)
+        S.DataService.BaseTableName = Name
+        S.DataService.DataCollectionMode = Database_Settings.enum_DataCollectionMode.Full_Text_Only
+        Sess_Mgr.AddSession(S)
+        Directory.CreateDirectory(Application.StartupPath & "/Queues/" & Name)
+        Dim Q As New QueueService
+        Q.WorkingDirectory = Name
+        Q.CreateMasterQueue()
+        Q.Add(S.SiteList)
+        Return S
+    End Function
+
+    ''' <summary>
+    ''' Clicks a link label as a user would.
+    ''' </summary>
+    Public Sub ClickLink(ByVal Link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
+    End Sub
+
+    ''' <summary>
+    ''' Waits, at most Seconds, until Done is true.
+    ''' </summary>
+    Public Function WaitFor(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 30) As Boolean
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do Until Done() OrElse Now > Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return Done()
+    End Function
+End Module
