@@ -1235,9 +1235,12 @@ Public Class Crawler
                 End If
                 lastHost = Urir.Host
             Next
-            ' The walk above sends nothing for the last host group of the page. Those links stay
-            ' in vLinks, which lives outside the page loop, and go out with the first batch of a
-            ' later page.
+            ' The last host group of the page is sent here, as the walk above sends a group only
+            ' when the host changes.
+            If vLinks.Count > 0 Then
+                qs.Add(vLinks)
+                vLinks = New Microsoft.VisualBasic.Collection
+            End If
             dTable.Clear()
 
 

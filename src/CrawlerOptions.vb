@@ -103,7 +103,7 @@ Public Class CrawlerOptions
                 xE1.InnerText = CStr(DefaultBrowser)
                 xE.AppendChild(xE1)
             End If
-            x.Save(Application.StartupPath & "\Data\Options.xml")
+            x.Save(Application.StartupPath & "\Data\options.xml")
         Catch ex As Exception
             ELog.AddError(ex)
         Finally

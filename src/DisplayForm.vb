@@ -687,11 +687,11 @@ Public Class DisplayForm
             Dim t As Integer
             For t = 0 To OpenInstances.CrawlerCount
                 If OpenInstances.OpenSessions(t).SessionName = ListView1.SelectedItems.Item(0).Text Then
-                    ' Caps the selector at the session's worker count; for example, with 3
-                    ' workers, entering 5 gives 3. Setting Value here raises ValueChanged again,
-                    ' and that pass finds the cap already met.
+                    ' Caps the selector at the session's last worker, counted from 0; for
+                    ' example, with 3 workers, entering 5 gives 2. Setting Value here raises
+                    ' ValueChanged again, and that pass finds the cap already met.
                     If SelectedWorker.Value >= OpenInstances.OpenSessions(t).Workers Then
-                        SelectedWorker.Value = OpenInstances.OpenSessions(t).Workers
+                        SelectedWorker.Value = OpenInstances.OpenSessions(t).Workers - 1
                     End If
                 End If
             Next

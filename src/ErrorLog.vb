@@ -7,7 +7,7 @@ Public Class ErrorLOG
         Try
             ' Overwrites the log with an empty Errors root; a failure here is ignored.
             x.LoadXml("<Errors></Errors>")
-            x.Save(Application.StartupPath & "\Data\ErrorLog.xml")
+            x.Save(Application.StartupPath & "\Data\ErrorLog.XML")
         Catch
         End Try
     End Function

@@ -207,11 +207,11 @@ Leave:
     Function CreateMasterQueue()
         If Not WorkingDirectory = "" Then
             'create a new master queue xml
-            If Not File.Exists(Application.StartupPath & "\Queues\" & WorkingDirectory & "\MasterQueue.xml") Then
+            If Not File.Exists(Application.StartupPath & "\Queues\" & WorkingDirectory & "\MasterQueue.Xml") Then
                 Dim NewXML As New XmlDocument
 
                 NewXML.LoadXml("<?xml version=""1.0"" encoding=""utf-8"" ?><Hosts></Hosts>")
-                NewXML.Save(Application.StartupPath & "\Queues\" & WorkingDirectory & "\MasterQueue.xml")
+                NewXML.Save(Application.StartupPath & "\Queues\" & WorkingDirectory & "\MasterQueue.Xml")
             End If
         End If
     End Function

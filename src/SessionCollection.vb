@@ -72,7 +72,8 @@ Public Class SessionCollection
 				If OpenSessions(intCounter).SessionName = SessionName Then
 					For IIntCounter = 0 To UBound(OpenSessions(intCounter).WebCrawlers)
 
-						If IsNothing(OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler) = False Then
+						' A worker that has already stopped is passed over, so each call stops a running one.
+						If IsNothing(OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler) = False AndAlso OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.IsStopped = False Then
 
 							OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.StopCrawl()
 

@@ -85,17 +85,14 @@ Public Class stats
     ''' </summary>
     Public Function EndSession(ByVal SessionName As String)
         Dim intCounter As Short
-        Dim Kept() As SessionCollection.SessionCollectionType = Nothing
+        ' An empty array rather than Nothing, so GetStatus still finds no session to report on.
+        Dim Kept() As SessionCollection.SessionCollectionType = New SessionCollection.SessionCollectionType() {}
 
         If Not IsNothing(OpenInstances.OpenSessions) Then
             OpenInstances.SStop(SessionName)
             For intCounter = 0 To OpenInstances.CrawlerCount
                 If OpenInstances.OpenSessions(intCounter).SessionName <> SessionName Then
-                    If IsNothing(Kept) Then
-                        ReDim Kept(0)
-                    Else
-                        ReDim Preserve Kept(UBound(Kept) + 1)
-                    End If
+                    ReDim Preserve Kept(UBound(Kept) + 1)
                     Kept(UBound(Kept)) = OpenInstances.OpenSessions(intCounter)
                 End If
             Next

@@ -32,6 +32,10 @@ Module TestData
     ''' A session stored in XML under a fresh folder, saved and queued as the wizard's Finish does.
     ''' </summary>
     Public Function SaveSession(ByVal Name As String, ByVal ParamArray Sites() As String) As CrawlerSession
+        Return SaveSession(Name, Nothing, Sites)
+    End Function
+
+    Public Function SaveSession(ByVal Name As String, ByVal Configure As Action(Of CrawlerSession), ByVal ParamArray Sites() As String) As CrawlerSession
         Dim S As New CrawlerSession
         S.Name = Name
         S.CrawlerMode = CrawlerSession.enum_CrawlerMode.Freewill
@@ -48,6 +52,7 @@ Module TestData
         Directory.CreateDirectory(S.DataService.StorageFolder)
         S.DataService.BaseTableName = Name
         S.DataService.DataCollectionMode = Database_Settings.enum_DataCollectionMode.Full_Text_Only
+        If Not IsNothing(Configure) Then Configure(S)
         Sess_Mgr.AddSession(S)
         Directory.CreateDirectory(Application.StartupPath & "/Queues/" & Name)
         Dim Q As New QueueService
@@ -55,6 +60,27 @@ Module TestData
         Q.CreateMasterQueue()
         Q.Add(S.SiteList)
         Return S
+    End Function
+
+    ''' <summary>
+    ''' Opens the session from the main window as the session list does and waits until its
+    ''' workers have stopped.
+    ''' </summary>
+    Public Function CrawlToEnd(ByVal Name As String) As Boolean
+        If IsNothing(Form_Display) Then Form_Display = New DisplayForm
+        Form_Display.StartCrawler(Name, Sess_Mgr.GetSession(Name).Workers)
+        Return WaitFor(Function() OpenInstances.OpenSessions.Where(Function(O) O.SessionName = Name).All(Function(O) O.WebCrawlers.All(Function(W) W.WebCrawler.Finished)), 60)
+    End Function
+
+    ''' <summary>
+    ''' The entries of one of the session's XML store files, or Nothing when it was not written.
+    ''' </summary>
+    Public Function Store(ByVal S As CrawlerSession, ByVal Kind As String) As XmlElement
+        Dim FileName As String = Path.Combine(S.DataService.StorageFolder, S.Name & "_" & Kind & "_0.XML")
+        If Not File.Exists(FileName) Then Return Nothing
+        Dim X As New XmlDocument
+        X.Load(FileName)
+        Return X.DocumentElement
     End Function
 
     ''' <summary>
