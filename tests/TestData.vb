@@ -91,6 +91,13 @@ Module TestData
     End Sub
 
     ''' <summary>
+    ''' Clicks a button of a form that is not shown.
+    ''' </summary>
+    Public Sub Click(ByVal Button As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' Waits, at most Seconds, until Done is true.
     ''' </summary>
     Public Function WaitFor(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 30) As Boolean

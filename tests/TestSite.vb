@@ -25,6 +25,7 @@ Public Class TestSite
             Return
         End Try
         Dim Page As String = Path.Combine(Application.StartupPath, "site", Context.Request.Url.AbsolutePath.TrimStart("/"c))
+        If Context.Request.Url.AbsolutePath = "/" Then Page = Path.Combine(Application.StartupPath, "site", "index.html")
         SyncLock Requests
             Requests.Add(Context.Request.Url.AbsolutePath)
         End SyncLock
