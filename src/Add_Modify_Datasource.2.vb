@@ -70,14 +70,14 @@ Partial Public Class Add_Modify_Datasource
         DisplaySettings += "\tab Pages Must Contain: \par"
         Dim S As String
         For Each S In KeyWordMust.Lines
-            DisplaySettings += "\tab \tab \i" & S & "\i0 \par"
+            DisplaySettings += "\tab \tab \i " & S & "\i0 \par"
         Next
         ' When the box is empty, a placeholder is written so the heading is not left with nothing
         ' under it.
         If KeyWordMust.TextLength = 0 Then DisplaySettings += "\tab \tab \i None Provided \i0 \par"
         DisplaySettings += "\tab Can Not Contain: \par"
         For Each S In KeywordNot.Lines
-            DisplaySettings = DisplaySettings & "\tab \tab \i" & S & "\io \par"
+            DisplaySettings = DisplaySettings & "\tab \tab \i " & S & "\i0 \par"
         Next
         If KeywordNot.TextLength = 0 Then DisplaySettings += "\tab \tab \i None Provided \i0 \cf0 \par"
 

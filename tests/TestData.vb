@@ -13,6 +13,7 @@ Module TestData
         File.WriteAllText(Application.StartupPath & "/Data/SiteTemplate.xml", "<SiteTemplates></SiteTemplates>")
         File.WriteAllText(Application.StartupPath & "/Data/banlist.xml", "<BanList></BanList>")
         File.WriteAllText(Application.StartupPath & "/Data/ErrorLog.XML", "<Errors></Errors>")
+        File.WriteAllText(Application.StartupPath & "/Data/options.xml", "<Options><TagFilter Attribute=""href"">a</TagFilter><Priority>2</Priority><SleepTime>750</SleepTime><IRTO>29000</IRTO></Options>")
         If Directory.Exists(Application.StartupPath & "/Queues") Then Directory.Delete(Application.StartupPath & "/Queues", True)
         Sess_Mgr = New SessionManager
         COptions.LoadOptions()
@@ -96,6 +97,32 @@ Module TestData
     Public Sub Click(ByVal Button As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Button, New Object() {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' Runs Action and answers every message box it shows with Answer, as a user would; returns
+    ''' the texts of those messages.
+    ''' </summary>
+    Public Function Answering(ByVal Answer As DialogResult, ByVal Action As Action) As List(Of String)
+        Dim Messages As New List(Of String)
+        Dim T As New Timer
+        T.Interval = 100
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If F.GetType().Name = "MessageBoxForm" Then
+                                       Messages.Add(CStr(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)))
+                                       F.DialogResult = Answer
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Try
+            Action()
+        Finally
+            T.Stop()
+            T.Dispose()
+        End Try
+        Return Messages
+    End Function
 
     ''' <summary>
     ''' Waits, at most Seconds, until Done is true.
