@@ -363,11 +363,11 @@ Public Class DataService
                                                     Item2.Text = p1.Item(x1).Attributes("URL").InnerText
                                                     Item1.SubItems.Add(Item2)
                                                     Item2 = New ListViewItem.ListViewSubItem
-                                                    Item2.Text = Mid(p1.Item(x1)("Content").InnerText, InStr(LCase(p1.Item(x1)("Content").InnerText), LCase(Find)), 255)
+                                                    Item2.Text = Mid(p1.Item(x1)("Content").InnerText, Math.Max(InStr(LCase(p1.Item(x1)("Content").InnerText), LCase(Find)), 1), 255)
                                                     Item1.SubItems.Add(Item2)
 
                                                     Item1.Text = HttpUtility.HtmlDecode(p1.Item(x1).Attributes("Title").InnerText)
-                                                    Item1.ToolTipText = p1.Item(x1).Attributes("URL").InnerText & " Preview Text: " & Mid(p1.Item(x1)("Content").InnerText, InStr(LCase(p1.Item(x1)("Content").InnerText), LCase(Find)), 255)
+                                                    Item1.ToolTipText = p1.Item(x1).Attributes("URL").InnerText & " Preview Text: " & Mid(p1.Item(x1)("Content").InnerText, Math.Max(InStr(LCase(p1.Item(x1)("Content").InnerText), LCase(Find)), 1), 255)
                                                     res = res + 1
                                                     Lv1.Items.Add(Item1)
                                             End Select

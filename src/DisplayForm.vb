@@ -354,7 +354,7 @@ Public Class DisplayForm
         'Perform Search Here
         Try
             ' A session that is currently open cannot be searched; the user must close it first.
-            If SessionInstanceCount.Contains(DBlist.SelectedItem) Then
+            If DBlist.SelectedIndex <> -1 AndAlso SessionInstanceCount.Contains(DBlist.SelectedItem) Then
                 MsgBox("The selected session is currently open. Please shut down it down then try searching again.")
             Else
                 If DBlist.SelectedIndex <> -1 Then

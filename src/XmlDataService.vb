@@ -182,14 +182,14 @@ Public Class XmlDataService
                 For tmpIndex = 0 To DocumentCount
                     xmdFile = OpenSearchDoc(SelectedSession, tmpIndex)
                     xmeElement = xmdFile.DocumentElement
-                    xmeElemDoc = xmeElement.SelectSingleNode("/Page/Pages[@URL ='" & wIndexInfo.Path & "']")
+                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL ='" & wIndexInfo.Path & "']")
                     DocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
                         xmeElemDoc.Attributes("Title").InnerText = wIndexInfo.Title
-                        xmeElemDoc.Attributes("IndexDate").InnerText = wIndexInfo.IndexDate
+                        xmeElemDoc.Attributes("Date").InnerText = wIndexInfo.IndexDate
                         xmeElemDoc.Attributes("Keywords").InnerText = wIndexInfo.Keywords
-                        xmeElemDoc.Attributes("Content").InnerText = wIndexInfo.Content
+                        xmeElemDoc("Content").InnerText = wIndexInfo.Content
                         xmeElement.ReplaceChild(xmeElemDoc, xmeElemDoc)
                         xmdFile.Save(SelectedSession & "_SEARCH_" & DocumentIndex & ".XML")
                         SState = ServState.Idle
@@ -292,12 +292,12 @@ Public Class XmlDataService
                 For tmpIndex = 0 To DocumentCount
                     xmdFile = OpenSearchDoc(SelectedSession, tmpIndex)
                     xmeElement = xmdFile.DocumentElement
-                    xmeElemDoc = xmeElement.SelectSingleNode("/Page/Pages[@URL ='" & wIndexInfo.Path & "']")
+                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL ='" & wIndexInfo.Path & "']")
                     DocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
                         xmeElemDoc.Attributes("Title").InnerText = wIndexInfo.Title
-                        xmeElemDoc.Attributes("IndexDate").InnerText = wIndexInfo.IndexDate
+                        xmeElemDoc.Attributes("Date").InnerText = wIndexInfo.IndexDate
                         xmeElemDoc.Attributes("Keywords").InnerText = wIndexInfo.Keywords
                         xmeElement.ReplaceChild(xmeElemDoc, xmeElemDoc)
                         xmdFile.Save(SelectedSession & "_SEARCH_" & DocumentIndex & ".XML")

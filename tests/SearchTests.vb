@@ -1,0 +1,121 @@
+Imports System.IO
+
+''' <summary>
+''' Searching what a session collected into its XML store, from the main window.
+''' </summary>
+Public Class SearchTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestData.Reset()
+        Form_Display = New DisplayForm
+        Assert.NotEqual(IntPtr.Zero, Form_Display.SearchResults.Handle)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form_Display.Dispose()
+        Form_Display = Nothing
+        DefaultBrowser = ""
+    End Sub
+
+    ''' <summary>
+    ''' Stores a page, an image and an e-mail address through DataService as the crawler does.
+    ''' </summary>
+    Private Function Collected(ByVal Name As String, ByVal Mode As Database_Settings.enum_DataCollectionMode) As CrawlerSession
+        Dim S As CrawlerSession = TestData.SaveSession(Name, Sub(C) C.DataService.DataCollectionMode = Mode)
+        Dim Store As New DataService
+        Store.DatabaseSettings = S.DataService
+        Dim Info As New DataService.DSIndexInfo With {.Title = "Crawl Home", .Path = "http://orchard.example/index.html", .Keywords = "APPLES,PEARS", .Content = "Fresh plums and cherries.", .IndexDate = Now}
+        If Mode >= Database_Settings.enum_DataCollectionMode.Full_Text_Only Then Store.AddFull(Info) Else Store.AddLight(Info)
+        Store.AddImage(New DataService.DSIndexInfo With {.Title = "Orchard Tree", .Path = "http://orchard.example/tree.png", .IndexDate = Now})
+        Store.AddEmail(New DataService.DSIndexInfo With {.EmailAddress = "grower@orchard.example", .IndexDate = Now})
+        Return S
+    End Function
+
+    ''' <summary>
+    ''' Chooses the session and the search mode, types the term and presses Search.
+    ''' </summary>
+    Private Function Search(ByVal Name As String, ByVal What As String, ByVal Term As String) As String()
+        Form_Display.DBlist.SelectedItem = Name
+        Form_Display.SearchWhat.SelectedItem = What
+        Form_Display.TextBox1.Text = Term
+        TestData.Click(Form_Display.Button1)
+        Return Form_Display.SearchResults.Items.Cast(Of ListViewItem).Select(Function(I) String.Join("|", I.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(SI) SI.Text))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SearchFindsTextImagesAndAddressesAndSaysWhenNothingMatches()
+        Collected("Full", Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses)
+        TestData.Click(Form_Display.Button4)
+        Form_Display.DBlist.SelectedItem = "Full"
+        Assert.Equal({"Text", "Images", "E-Mail Addresses"}, Form_Display.SearchWhat.Items.Cast(Of String).ToArray())
+
+        Assert.Equal({"Crawl Home|http://orchard.example/index.html|plums and cherries."}, Search("Full", "Text", "plums"))
+        Assert.Equal("1 Matches Found...", Form_Display.ResCount.Text)
+        Assert.Equal({"Orchard Tree|http://orchard.example/tree.png"}, Search("Full", "Images", "tree"))
+        Assert.Equal({"grower@orchard.example"}, Search("Full", "E-Mail Addresses", "grower"))
+        Assert.Equal({"No Matches Found"}, Search("Full", "Text", "walnuts"))
+        Assert.Equal("0 Matches Found...", Form_Display.ResCount.Text)
+    End Sub
+
+    <Theory>
+    <InlineData(Database_Settings.enum_DataCollectionMode.Full_Text_Only, "Text", "cherries", 1)>
+    <InlineData(Database_Settings.enum_DataCollectionMode.Full_Text_Only, "Text", "crawl home", 1)>
+    <InlineData(Database_Settings.enum_DataCollectionMode.Light_Text_Only, "Text", "pears", 1)>
+    <InlineData(Database_Settings.enum_DataCollectionMode.Light_Text_Only, "Text", "cherries", 0)>
+    <InlineData(Database_Settings.enum_DataCollectionMode.Images_Only, "Images", "tree.png", 1)>
+    Public Sub EachModeMatchesItsOwnFields(ByVal Mode As Database_Settings.enum_DataCollectionMode, ByVal What As String, ByVal Term As String, ByVal Matches As Integer)
+        Collected("Fields", Mode)
+        TestData.Click(Form_Display.Button4)
+        Search("Fields", What, Term)
+        Assert.Equal(Matches & " Matches Found...", Form_Display.ResCount.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SearchRefusesWithoutASessionAndWhileTheSessionIsOpen()
+        Collected("Busy", Database_Settings.enum_DataCollectionMode.Full_Text_Only)
+        TestData.Click(Form_Display.Button4)
+        Assert.Contains("must be selected first", TestData.Answering(DialogResult.OK, Sub() TestData.Click(Form_Display.Button1)).Single())
+        Form_Display.DBlist.SelectedItem = "Busy"
+        SessionInstanceCount.Add("Busy", 1)
+        Assert.Contains("currently open", TestData.Answering(DialogResult.OK, Sub() TestData.Click(Form_Display.Button1)).Single())
+    End Sub
+
+    <Fact>
+    Public Sub AStoredPageStoredAgainIsUpdatedNotRepeated()
+        Dim S As CrawlerSession = Collected("Again", Database_Settings.enum_DataCollectionMode.Full_Text_Only)
+        Dim Store As New DataService
+        Store.DatabaseSettings = S.DataService
+        Store.AddFull(New DataService.DSIndexInfo With {.Title = "Crawl Home Again", .Path = "http://orchard.example/index.html", .Keywords = "QUINCES", .Content = "Only quinces now.", .IndexDate = #1/2/2030#})
+        Dim Pages As XmlElement = TestData.Store(S, "SEARCH")
+        Assert.Equal(1, Pages.ChildNodes.Count)
+        Assert.Equal("Crawl Home Again", Pages("Page").GetAttribute("Title"))
+        Assert.Equal("Only quinces now.", Pages("Page")("Content").InnerText)
+        Assert.Equal(CStr(#1/2/2030#), Pages("Page").GetAttribute("Date"))
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickingAResultOpensItsAddressInTheBrowser()
+        Dim Log As String = Path.Combine(Application.StartupPath, "BrowserStub.log")
+        File.Delete(Log)
+        DefaultBrowser = "mono " & Path.Combine(Application.StartupPath, "BrowserStub.exe")
+        Dim S As CrawlerSession = TestData.SaveSession("Open", Sub(C) C.DataService.DataCollectionMode = Database_Settings.enum_DataCollectionMode.Light_Text_Only)
+        Dim Store As New DataService
+        Store.DatabaseSettings = S.DataService
+        Store.AddLight(New DataService.DSIndexInfo With {.Title = "Odd", .Path = "http://orchard.example/a b""c.html", .Keywords = "N/A", .IndexDate = Now})
+        TestData.Click(Form_Display.Button4)
+        Search("Open", "Text", "odd")
+        Form_Display.SearchResults.Items(0).Selected = True
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form_Display.SearchResults, New Object() {EventArgs.Empty})
+        Assert.True(TestData.WaitFor(Function() File.Exists(Log), 20))
+        Assert.Equal("http://orchard.example/a b%22c.html", File.ReadAllText(Log).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub RecordCountAddsThePagesOfEverySessionsFiles()
+        Dim One As CrawlerSession = Collected("One", Database_Settings.enum_DataCollectionMode.Full_Text_Only)
+        Dim Two As CrawlerSession = Collected("Two", Database_Settings.enum_DataCollectionMode.Light_Text_Only)
+        File.WriteAllText(Path.Combine(Two.DataService.StorageFolder, "Two_SEARCH_1.XML"), "<Pages><Page URL=""a""/><Page URL=""b""/></Pages>")
+        Assert.Equal(4L, DS.GlobalRecordCount())
+    End Sub
+End Class
