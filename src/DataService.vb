@@ -259,23 +259,26 @@ Public Class DataService
                     End If
                     While rs3.Read
                         Item1 = New ListViewItem
+                        ' Every row lists Title and URL; only the full table has the Content that the
+                        ' preview column shows.
+                        Item2 = New ListViewItem.ListViewSubItem
+                        Item2.Text = rs3.Item("URL").ToString
+                        Item1.SubItems.Add(Item2)
+                        Item1.Text = HttpUtility.HtmlDecode(rs3.Item("Title").ToString)
+                        Item1.ToolTipText = rs3.Item("URL").ToString
                         Select Case DatabaseSettings.DataCollectionMode
-                            Case Database_Settings.enum_DataCollectionMode.Light_Text_Only
+                            Case Database_Settings.enum_DataCollectionMode.Full_Text_Only, Database_Settings.enum_DataCollectionMode.Full_Text_Images, Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses
                                 Item2 = New ListViewItem.ListViewSubItem
-                                Item2.Text = rs3.Item("URL").ToString
+                                ' Preview is up to 255 characters starting at the first match, or at
+                                ' the start when only the title or keywords matched. For example, a
+                                ' match at character 40 of a 1,000-character content gives
+                                ' characters 40 to 294.
+                                Item2.Text = Mid(rs3.Item("Content").ToString, Math.Max(InStr(LCase(rs3.Item("Content").ToString), LCase(Find)), 1), 255)
                                 Item1.SubItems.Add(Item2)
-                                Item2 = New ListViewItem.ListViewSubItem
-                                ' Preview is up to 255 characters starting at the first match. For
-                                ' example, a match at character 40 of a 1,000-character content
-                                ' gives characters 40 to 294.
-                                Item2.Text = Mid(rs3.Item("Content").ToString, InStr(LCase(rs3.Item("Content").ToString), LCase(Find)), 255)
-                                Item1.SubItems.Add(Item2)
-
-                                Item1.Text = HttpUtility.HtmlDecode(rs3.Item("Title").ToString)
-                                Item1.ToolTipText = Mid(rs3.Item("Content").ToString, InStr(LCase(rs3.Item("Content").ToString), LCase(Find)), 255)
-                                res = res + 1
-                                Lv1.Items.Add(Item1)
+                                Item1.ToolTipText = Item2.Text
                         End Select
+                        res = res + 1
+                        Lv1.Items.Add(Item1)
                         System.Windows.Forms.Application.DoEvents()
                     End While
                     ' The reader must be closed before DbCommand runs anything else.
@@ -675,8 +678,9 @@ tag1:
             temps = Sess_Mgr.GetSession(z1)
             Select Case temps.DataService.DataServiceProvider
                 Case Database_Settings.enum_DataBaseType.MSSQL
-                    ' The table name comes from this instance's DatabaseSettings and the query
-                    ' runs on this instance's DbCommand, so that connection must be open.
+                    ' The session's own settings open this instance's connection for the count.
+                    DatabaseSettings = temps.DataService
+                    InitSQL()
                     QStr = "SELECT COUNT(ID) AS RECCOUNT FROM [" & DatabaseSettings.BaseTableName & "_WEB PAGES];"
                     DbCommand.CommandText = QStr
                     rs3 = DbCommand.ExecuteReader()
@@ -684,6 +688,7 @@ tag1:
                         GlobalRecordCount = GlobalRecordCount + rs3.Item("RECCOUNT")
                     End If
                     rs3.Close()
+                    CloseSQL()
 
                 Case Database_Settings.enum_DataBaseType.XML
                     indexPath = "//Pages/*"
