@@ -4,6 +4,10 @@ Public Class StartTests
     <Fact>
     Public Sub StartPassesTheEvaluationCheckLoadsOptionsAndBanListAndBuildsTheMainWindow()
         TestData.Reset()
+        Dim F_Splash As New Splash
+        F_Splash.Show()
+        Assert.True(TestData.WaitFor(Function() F_Splash.IsDone, 10))
+        F_Splash.Close()
         Assert.InRange(GetEvalDays(), 1, 15)
         COptions.LoadOptions()
         Assert.Equal("href", COptions.LinkFilter("a"))

@@ -91,5 +91,22 @@ Public Class WindowTests
         Dim Log As New XmlDocument
         Log.Load(Application.StartupPath & "/Data/ErrorLog.XML")
         Assert.Equal("LOG RESET", Log.SelectSingleNode("/Errors/ERROR[Message='disk on fire']/Notes").InnerText)
+        Dim Viewer As New ErrorLogForm
+        Viewer.Show()
+        Assert.Equal("disk on fire", Viewer.ListView1.Items(0).Text)
+        Viewer.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ConsoleCommandsListStartAndStopSessions()
+        SaveBusySession("Typed")
+        MConsole = New MunchConsole
+        Scripting.ExecuteCommand("sessions")
+        Scripting.ExecuteCommand("start Typed")
+        Assert.Equal(CShort(3), OpenInstances.OpenSessions(0).Workers)
+        Scripting.ExecuteCommand("stop Typed")
+        Assert.Equal(CShort(-1), OpenInstances.CrawlerCount)
+        Scripting.ExecuteCommand("fly")
+        Assert.Equal({"Typed", "Started Typed", "Stopped Typed", "Unknown command: fly", ""}, MConsole.ConsoleText.Lines)
     End Sub
 End Class
