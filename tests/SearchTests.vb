@@ -32,17 +32,6 @@ Public Class SearchTests
         Return S
     End Function
 
-    ''' <summary>
-    ''' Chooses the session and the search mode, types the term and presses Search.
-    ''' </summary>
-    Private Function Search(ByVal Name As String, ByVal What As String, ByVal Term As String) As String()
-        Form_Display.DBlist.SelectedItem = Name
-        Form_Display.SearchWhat.SelectedItem = What
-        Form_Display.TextBox1.Text = Term
-        TestData.Click(Form_Display.Button1)
-        Return Form_Display.SearchResults.Items.Cast(Of ListViewItem).Select(Function(I) String.Join("|", I.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(SI) SI.Text))).ToArray()
-    End Function
-
     <Fact>
     Public Sub SearchFindsTextImagesAndAddressesAndSaysWhenNothingMatches()
         Collected("Full", Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses)
@@ -50,11 +39,11 @@ Public Class SearchTests
         Form_Display.DBlist.SelectedItem = "Full"
         Assert.Equal({"Text", "Images", "E-Mail Addresses"}, Form_Display.SearchWhat.Items.Cast(Of String).ToArray())
 
-        Assert.Equal({"Crawl Home|http://orchard.example/index.html|plums and cherries."}, Search("Full", "Text", "plums"))
+        Assert.Equal({"Crawl Home|http://orchard.example/index.html|plums and cherries."}, TestData.Search("Full", "Text", "plums"))
         Assert.Equal("1 Matches Found...", Form_Display.ResCount.Text)
-        Assert.Equal({"Orchard Tree|http://orchard.example/tree.png"}, Search("Full", "Images", "tree"))
-        Assert.Equal({"grower@orchard.example"}, Search("Full", "E-Mail Addresses", "grower"))
-        Assert.Equal({"No Matches Found"}, Search("Full", "Text", "walnuts"))
+        Assert.Equal({"Orchard Tree|http://orchard.example/tree.png"}, TestData.Search("Full", "Images", "tree"))
+        Assert.Equal({"grower@orchard.example"}, TestData.Search("Full", "E-Mail Addresses", "grower"))
+        Assert.Equal({"No Matches Found"}, TestData.Search("Full", "Text", "walnuts"))
         Assert.Equal("0 Matches Found...", Form_Display.ResCount.Text)
     End Sub
 
@@ -66,8 +55,7 @@ Public Class SearchTests
     <InlineData(Database_Settings.enum_DataCollectionMode.Images_Only, "Images", "tree.png", 1)>
     Public Sub EachModeMatchesItsOwnFields(ByVal Mode As Database_Settings.enum_DataCollectionMode, ByVal What As String, ByVal Term As String, ByVal Matches As Integer)
         Collected("Fields", Mode)
-        TestData.Click(Form_Display.Button4)
-        Search("Fields", What, Term)
+        TestData.Search("Fields", What, Term)
         Assert.Equal(Matches & " Matches Found...", Form_Display.ResCount.Text)
     End Sub
 
@@ -103,8 +91,7 @@ Public Class SearchTests
         Dim Store As New DataService
         Store.DatabaseSettings = S.DataService
         Store.AddLight(New DataService.DSIndexInfo With {.Title = "Odd", .Path = "http://orchard.example/a b""c.html", .Keywords = "N/A", .IndexDate = Now})
-        TestData.Click(Form_Display.Button4)
-        Search("Open", "Text", "odd")
+        TestData.Search("Open", "Text", "odd")
         Form_Display.SearchResults.Items(0).Selected = True
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form_Display.SearchResults, New Object() {EventArgs.Empty})
         Assert.True(TestData.WaitFor(Function() File.Exists(Log), 20))

@@ -61,15 +61,6 @@ Public Class SqlTests
         Return F
     End Function
 
-    Private Function Search(ByVal Name As String, ByVal What As String, ByVal Term As String) As String()
-        TestData.Click(Form_Display.Button4)
-        Form_Display.DBlist.SelectedItem = Name
-        Form_Display.SearchWhat.SelectedItem = What
-        Form_Display.TextBox1.Text = Term
-        TestData.Click(Form_Display.Button1)
-        Return Form_Display.SearchResults.Items.Cast(Of ListViewItem).Select(Function(I) String.Join("|", I.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(SI) SI.Text))).ToArray()
-    End Function
-
     <Fact>
     Public Sub WizardBrowsesAndCreatesDatabasesAndFinishCreatesTheSessionsTables()
         Form_AddModifyDataSource = New Add_Modify_Datasource
@@ -104,11 +95,11 @@ Public Class SqlTests
         Assert.True(TestData.CrawlToEnd("Sql"))
         GStats.EndSession("Sql")
 
-        Assert.Equal({"Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"}, Search("Sql", "Text", "plums").Select(Function(R) Left(R, Len("Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"))).ToArray())
+        Assert.Equal({"Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"}, TestData.Search("Sql", "Text", "plums").Select(Function(R) Left(R, Len("Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"))).ToArray())
         Assert.Equal("1 Matches Found...", Form_Display.ResCount.Text)
-        Assert.Equal(2, Search("Sql", "Images", TestSite.Root).Length)
-        Assert.Equal({"nuts@orchard.example"}, Search("Sql", "E-Mail Addresses", "nuts"))
-        Assert.Equal({"No Matches Found"}, Search("Sql", "Text", "zebra"))
+        Assert.Equal(2, TestData.Search("Sql", "Images", TestSite.Root).Length)
+        Assert.Equal({"nuts@orchard.example"}, TestData.Search("Sql", "E-Mail Addresses", "nuts"))
+        Assert.Equal({"No Matches Found"}, TestData.Search("Sql", "Text", "zebra"))
         Assert.Equal(2L, DS.GlobalRecordCount())
     End Sub
 
@@ -121,8 +112,8 @@ Public Class SqlTests
         Store.AddLight(New DataService.DSIndexInfo With {.Title = "O'Neil's Orchard", .Path = "http://orchard.example/it's", .Keywords = "PEARS", .IndexDate = Now})
         Store.AddLight(New DataService.DSIndexInfo With {.Title = "O'Neil's Orchard Again", .Path = "http://orchard.example/it's", .Keywords = "QUINCES", .IndexDate = Now})
         Store.CloseSQL()
-        Assert.Equal({"O'Neil's Orchard Again|http://orchard.example/it's"}, Search("Light", "Text", "quinces"))
-        Assert.Equal({"No Matches Found"}, Search("Light", "Text", "pears"))
+        Assert.Equal({"O'Neil's Orchard Again|http://orchard.example/it's"}, TestData.Search("Light", "Text", "quinces"))
+        Assert.Equal({"No Matches Found"}, TestData.Search("Light", "Text", "pears"))
     End Sub
 
     <Fact>

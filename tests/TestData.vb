@@ -85,6 +85,19 @@ Module TestData
     End Function
 
     ''' <summary>
+    ''' Opens the search panel, chooses the session and the search mode, types the term and presses
+    ''' Search; returns the result rows, their columns joined by |.
+    ''' </summary>
+    Public Function Search(ByVal Name As String, ByVal What As String, ByVal Term As String) As String()
+        TestData.Click(Form_Display.Button4)
+        Form_Display.DBlist.SelectedItem = Name
+        Form_Display.SearchWhat.SelectedItem = What
+        Form_Display.TextBox1.Text = Term
+        TestData.Click(Form_Display.Button1)
+        Return Form_Display.SearchResults.Items.Cast(Of ListViewItem).Select(Function(I) String.Join("|", I.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(SI) SI.Text))).ToArray()
+    End Function
+
+    ''' <summary>
     ''' Clicks a link label as a user would.
     ''' </summary>
     Public Sub ClickLink(ByVal Link As LinkLabel)
