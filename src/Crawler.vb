@@ -416,17 +416,6 @@ Public Class Crawler
                                     For Each Site In Me.Session.SiteList
                                         Dim tUri As Uri = New Uri(u)
 
-                                        'Does the first Url contain the host uri
-                                        If InStr(LCase(u), pageUri.Host, CompareMethod.Text) <= 0 Then
-
-                                            If u.StartsWith("/") Then
-                                                u = "http://" + pageUri.Host + u
-                                            Else
-                                                u = "http://" + pageUri.Host + "/" + u
-                                            End If
-
-                                        End If
-
                                         Dim PUri As Uri = New Uri(Site)
                                         If InStr(LCase(tUri.Host), LCase(PUri.Host), CompareMethod.Text) > 0 Then
 
@@ -1557,15 +1546,15 @@ NextItemLoopAquire:
     End Sub
 
     ''' <summary>
-    ''' Freewill follows any link. Site_Restricted keeps links whose host contains a host from
-    ''' SiteList. Page_Restricted collects no links.
-    ''' </summary>
-    ''' <summary>
     ''' What CheckEXT must return for an address to be downloaded or queued.
     ''' </summary>
     Public Enum C_URL_Valid_Type
         OK = FileType.WebPage
     End Enum
+    ''' <summary>
+    ''' Freewill follows any link. Site_Restricted keeps links whose host contains a host from
+    ''' SiteList. Page_Restricted collects no links.
+    ''' </summary>
     Public Enum C_Mode
         Freewill = 0
         Site_Restricted = 1

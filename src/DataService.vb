@@ -737,9 +737,12 @@ tag1:
             Case Database_Settings.enum_DataBaseType.XML
                 ' The XML store is addressed by folder plus base name. For example, folder
                 ' C:\Index and base site give C:\Index\site. It is set before every add so xDs
-                ' writes under this instance's settings.
+                ' writes under this instance's settings. The workers share xDs and its files, so each
+                ' add holds xDs until its write is done.
+                SyncLock xDs
                 xDs.SessionName = DatabaseSettings.StorageFolder & "\" & DatabaseSettings.BaseTableName
                 xDs.AddFull(wIndexInfo)
+                End SyncLock
 
         End Select
     End Function
@@ -758,8 +761,10 @@ tag1:
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
                 Case Database_Settings.enum_DataBaseType.XML
+                    SyncLock xDs
                     xDs.SessionName = DatabaseSettings.StorageFolder & "\" & DatabaseSettings.BaseTableName
                     xDs.AddLight(wIndexInfo)
+                    End SyncLock
 
             End Select
         Catch ex As Exception
@@ -784,8 +789,10 @@ tag1:
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
                 Case Database_Settings.enum_DataBaseType.XML
+                    SyncLock xDs
                     xDs.SessionName = DatabaseSettings.StorageFolder & "\" & DatabaseSettings.BaseTableName
                     xDs.AddImage(wIndexInfo)
+                    End SyncLock
             End Select
         End If
     End Function
@@ -804,8 +811,10 @@ tag1:
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
                 Case Database_Settings.enum_DataBaseType.XML
+                    SyncLock xDs
                     xDs.SessionName = DatabaseSettings.StorageFolder & "\" & DatabaseSettings.BaseTableName
                     xDs.AddEmail(wIndexInfo)
+                    End SyncLock
 
 
             End Select

@@ -382,7 +382,7 @@ Public Class DisplayForm
                         'search e-mail addresses and display
                     End If
 
-                    If DS.DatabaseSettings.DataServiceProvider = Database_Settings.enum_DataBaseType.MSSQL Then
+                    If ds1.DatabaseSettings.DataServiceProvider = Database_Settings.enum_DataBaseType.MSSQL Then
                         ds1.CloseSQL()
                     End If
                 Else

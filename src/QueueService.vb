@@ -36,6 +36,9 @@ Public Class QueueService
     Public Mode As CrawlerSession.enum_CrawlerMode
     Public FreeWillMode As CrawlerSession.enum_FreewillMode
     Public WorkingDirectory As String
+    ' The workers of a session share its queue files, so Add and GetURL hold this lock while they
+    ' read and rewrite them: under Mono a second writer empties a file even when it is refused.
+    Private Shared QueueLock As New Object
 
 
     Public Function RepairQueue(ByVal FileName As String, ByVal pQueueType As QueueService.QueueType) As Long
@@ -158,8 +161,8 @@ Leave:
 
 
         ' The octets are kept per working directory under the keys WorkingDirectory & "1" to "4".
-        ' They are seeded from StartIP only on the first call, and later calls continue from the
-        ' stored position.
+        ' They are seeded one below StartIP only on the first call, and later calls continue from the
+        ' stored position, the address last handed out.
         If PublicDeclares.IPLIST.ContainsKey(WorkingDirectory & "1") = False Then
             PublicDeclares.IPLIST.Add(WorkingDirectory & "1", pStartIP(0))
         End If
@@ -170,7 +173,7 @@ Leave:
             PublicDeclares.IPLIST.Add(WorkingDirectory & "3", pStartIP(2))
         End If
         If PublicDeclares.IPLIST.ContainsKey(WorkingDirectory & "4") = False Then
-            PublicDeclares.IPLIST.Add(WorkingDirectory & "4", pStartIP(3))
+            PublicDeclares.IPLIST.Add(WorkingDirectory & "4", pStartIP(3) - 1)
         End If
 
 
@@ -180,14 +183,12 @@ Leave:
         Dim Bit4 As Short = PublicDeclares.IPLIST(WorkingDirectory & "4")
 
 
-        'increment after each run
-        Bit4 += 1
-        ' Bit4 has already been advanced, so the end address itself is never returned. The stored
-        ' position is only written back when an address is returned, so once the end is reached
-        ' every later call returns "Empty" again.
+        ' Once the end address has been handed out, every later call returns "Empty".
         If Bit1 = EndIP(0) AndAlso Bit2 = EndIP(1) AndAlso Bit3 = EndIP(2) AndAlso Bit4 = EndIP(3) Then
             Return "Empty"
         End If
+        'increment after each run
+        Bit4 += 1
         If Bit4 = 255 Then Bit4 = 0 : Bit3 += 1
         If Bit3 = 255 Then Bit3 = 0 : Bit2 += 1
         If Bit2 = 255 Then Bit2 = 0 : Bit1 += 1
@@ -252,7 +253,7 @@ reget:
         Catch E As Exception
             ' A locked file is retried immediately with no limit. After a repair the function
             ' returns no host name.
-            If InStr(E.Message, "The process cannot access the file") > 0 Then
+            If InStr(E.Message, "The process cannot access the file") > 0 Or InStr(E.Message, "Sharing violation") > 0 Then
                 GoTo reget
 
             ElseIf InStr(E.Message, "Unexpected end of file while parsing Name") > 0 Then
@@ -318,9 +319,9 @@ reget:
             End If
 
         Catch E As Exception
-            ' Only "being used by another process" is retried. Other errors are logged, and the
-            ' function then returns False.
-            If InStr(E.Message, " it is being used by another process.") > 0 Then
+            ' Only "being used by another process" (Mono: "Sharing violation") is retried. Other errors
+            ' are logged, and the function then returns False.
+            If InStr(E.Message, " it is being used by another process.") > 0 Or InStr(E.Message, "Sharing violation") > 0 Then
                 GoTo reget
             Else
                 ELOG.AddError(E, "None Provided")
@@ -359,7 +360,7 @@ reget:
         Catch E As Exception
             If InStr(E.Message, "The process cannot access the file") > 0 Then
                 GoTo reget
-            ElseIf InStr(E.Message, " it is being used by another process.") > 0 Then
+            ElseIf InStr(E.Message, " it is being used by another process.") > 0 Or InStr(E.Message, "Sharing violation") > 0 Then
                 GoTo reget
             Else
                 ELOG.AddError(E, "None Provided")
@@ -429,7 +430,7 @@ reget:
         Catch E As Exception
             If InStr(E.Message, "The process cannot access the file") > 0 Then
                 GoTo reget
-            ElseIf InStr(E.Message, " it is being used by another process.") > 0 Then
+            ElseIf InStr(E.Message, " it is being used by another process.") > 0 Or InStr(E.Message, "Sharing violation") > 0 Then
                 GoTo reget
             Else
                 ELOG.AddError(E, "None Provided")
@@ -450,6 +451,7 @@ reget:
 
 
     Public Function Add(ByVal URLs As Collection) As Long
+        SyncLock QueueLock
         Dim xRoot As XmlElement
         Dim xNode As XmlElement
         Dim xAtt As XmlAttribute
@@ -573,9 +575,11 @@ reget:
         End Try
 
 getanother:
+        End SyncLock
     End Function
 
     Public Function GetURL() As String
+        SyncLock QueueLock
 getanother:
         Dim xRoot As XmlElement
         Dim xNode As XmlElement
@@ -626,6 +630,7 @@ getanother:
             GoTo getanother
         End Try
 
+        End SyncLock
     End Function
 
 

@@ -98,10 +98,10 @@ Public Class XmlDataService
                 End If
                 Return xmdFile
             Catch e As Exception
-                ' A locked file is recognised only by this message text, and the loop then retries
+                ' A locked file is recognised by the Windows or the Mono message text, and the loop then retries
                 ' at once with no delay until the lock clears. Any other error is logged and the
                 ' loop ends without Return, so the caller gets Nothing.
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -122,7 +122,7 @@ Public Class XmlDataService
                 End If
                 Return xmdFile
             Catch e As Exception
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -143,7 +143,7 @@ Public Class XmlDataService
                 End If
                 Return xmdFile
             Catch e As Exception
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -262,7 +262,7 @@ Public Class XmlDataService
                 ' Two lock messages are accepted. Either one restarts the whole pass from the gate
                 ' and re-reads the hit count.
                 If InStr(e.Message, "The process cannot access the file", CompareMethod.Text) > 0 Then Continue Do
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -352,7 +352,7 @@ Public Class XmlDataService
             Catch e As Exception
                 SState = ServState.Idle
                 If InStr(e.Message, "The process cannot access the file", CompareMethod.Text) > 0 Then Continue Do
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -436,7 +436,7 @@ Public Class XmlDataService
             Catch e As Exception
                 IState = ServState.Idle
                 If InStr(e.Message, "The process cannot access the file", CompareMethod.Text) > 0 Then Continue Do
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do
@@ -571,7 +571,7 @@ Public Class XmlDataService
             Catch e As Exception
                 EState = ServState.Idle
                 If InStr(e.Message, "The process cannot access the file", CompareMethod.Text) > 0 Then Continue Do
-                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Then Continue Do
+                If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
             Exit Do

@@ -56,6 +56,19 @@ Public Class CrawlTests
     End Sub
 
     <Fact>
+    Public Sub ThreeWorkersCrawlOneSiteToTheEndStoringEachPageOnceAndKeepTheirQueueWhole()
+        Dim S As CrawlerSession = TestData.SaveSession("Busy", Sub(C) C.Workers = 3, TestSite.Root & "n/0.html")
+        Assert.True(TestData.CrawlToEnd("Busy"))
+        Dim Stored As IEnumerable(Of String) = TestData.Store(S, "SEARCH").SelectNodes("Page/@URL").Cast(Of XmlAttribute).Select(Function(A) A.Value)
+        Assert.Equal(TestSite.Pages, Stored.Count())
+        Assert.Equal(TestSite.Pages, Stored.Distinct().Count())
+        Dim Queue As New XmlDocument
+        Queue.Load(Application.StartupPath & "/Queues/Busy/MasterQueue.Xml")
+        Queue.Load(Application.StartupPath & "/Queues/Busy/127001.xml")
+        Assert.Equal(TestSite.Pages, Queue.SelectNodes("/Addresses/Link[@Status='Processed']").Count)
+    End Sub
+
+    <Fact>
     Public Sub KeywordFiltersKeepPagesThatMustAndDropPagesThatMustNotContainAWord()
         Dim Must As CrawlerSession = TestData.SaveSession("Must", Sub(C) C.KeywordMust.Add("walnuts"), TestSite.Root & "index.html")
         Dim MustNot As CrawlerSession = TestData.SaveSession("MustNot", Sub(C) C.KeywordNot.Add("walnuts"), TestSite.Root & "index.html")
@@ -80,9 +93,11 @@ Public Class CrawlTests
 
     <Fact>
     Public Sub SiteRestrictedFollowsTheListedHostsAndPageRestrictedOnlyTheListedPages()
-        TestData.SaveSession("Sites", Sub(C) C.CrawlerMode = CrawlerSession.enum_CrawlerMode.SiteRestricted, TestSite.Root)
+        TestData.SaveSession("Sites", Sub(C) C.CrawlerMode = CrawlerSession.enum_CrawlerMode.SiteRestricted, TestSite.Root & "hosts.html", TestSite.Second & "framed.html")
         Assert.True(TestData.CrawlToEnd("Sites"))
         Assert.True(Site.Asked("/page2.html"))
+        Assert.True(Site.Asked("/index.html"))
+        Assert.False(File.Exists(Application.StartupPath & "/Queues/Sites/localhost.xml"))
         Site.Requests.Clear()
         TestData.SaveSession("Pages", Sub(C) C.CrawlerMode = CrawlerSession.enum_CrawlerMode.PageRestricted, TestSite.Root & "index.html")
         Assert.True(TestData.CrawlToEnd("Pages"))
@@ -90,11 +105,11 @@ Public Class CrawlTests
     End Sub
 
     <Fact>
-    Public Sub IpDiscoveryWalksTheRangeAndEndsBeforeItsEnd()
+    Public Sub IpDiscoveryWalksTheRangeFromItsStartToItsEnd()
         Dim Q As New QueueService
         Q.CurSession = New CrawlerSession
-        Q.CurSession.StartIP = "127.0.0.1"
-        Q.CurSession.EndIP = "127.0.0.4"
+        Q.CurSession.StartIP = "127.0.0.2"
+        Q.CurSession.EndIP = "127.0.0.3"
         Q.WorkingDirectory = "Range"
         Assert.Equal("http://127.0.0.2/", Q.GetIPAddress())
         Assert.Equal("http://127.0.0.3/", Q.GetIPAddress())

@@ -45,6 +45,8 @@ Public Class SearchTests
         Assert.Equal({"grower@orchard.example"}, TestData.Search("Full", "E-Mail Addresses", "grower"))
         Assert.Equal({"No Matches Found"}, TestData.Search("Full", "Text", "walnuts"))
         Assert.Equal("0 Matches Found...", Form_Display.ResCount.Text)
+        TestData.Click(Form_Display.Button1)
+        Assert.DoesNotContain("<ERROR", File.ReadAllText(Application.StartupPath & "/Data/ErrorLog.XML"))
     End Sub
 
     <Theory>

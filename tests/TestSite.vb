@@ -2,16 +2,20 @@ Imports System.IO
 Imports System.Net
 
 ''' <summary>
-''' Serves the pages under tests/site on 127.0.0.1 and records the paths asked for.
+''' Serves the pages under tests/site and the numbered pages under /n/ on 127.0.0.1 and 127.0.0.2
+''' and records the paths asked for.
 ''' </summary>
 Public Class TestSite
     Implements IDisposable
     Public Const Root As String = "http://127.0.0.1:18080/"
+    Public Const Second As String = "http://127.0.0.2:18080/"
+    Public Const Pages As Integer = 300
     Public Requests As New List(Of String)
     Private Listener As New HttpListener
 
     Public Sub New()
         Listener.Prefixes.Add(Root)
+        Listener.Prefixes.Add(Second)
         Listener.Start()
         Listener.BeginGetContext(AddressOf Serve, Nothing)
     End Sub
@@ -29,7 +33,12 @@ Public Class TestSite
         SyncLock Requests
             Requests.Add(Context.Request.Url.AbsolutePath)
         End SyncLock
-        If File.Exists(Page) Then
+        If Context.Request.Url.AbsolutePath.StartsWith("/n/") Then
+            ' Numbered pages 0 to Pages - 1, each linking to two others, reached from 0.
+            Dim N As Integer = Val(Path.GetFileNameWithoutExtension(Page))
+            Dim Body() As Byte = Text.Encoding.UTF8.GetBytes("<html><body><a href=""" & (N + 1) Mod Pages & ".html"">a</a><a href=""" & N * 2 Mod Pages & ".html"">b</a></body></html>")
+            Context.Response.OutputStream.Write(Body, 0, Body.Length)
+        ElseIf File.Exists(Page) Then
             Dim Body() As Byte = File.ReadAllBytes(Page)
             Context.Response.OutputStream.Write(Body, 0, Body.Length)
         Else
