@@ -70,14 +70,14 @@ Public Class WindowTests
                                       C.Workers = 1
                                       C.Scheduling.Mode = c_Scheduling.SchedulingMode.WeeklySchedule
                                       Dim Day As FieldInfo = GetType(c_Scheduling).GetField(Today)
-                                      Day.SetValue(C.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = Now.AddHours(-1).ToString("HH:mm"), .StopTime = Now.AddHours(1).ToString("HH:mm"), .Enabled = True})
+                                      Day.SetValue(C.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = "00:00", .StopTime = "23:59:59", .Enabled = True})
                                   End Sub)
         Sess_Mgr.AutoSession()
         Assert.True(TestData.WaitFor(Function() SessionInstanceCount.Contains("Weekly")))
 
         Dim S As CrawlerSession = Sess_Mgr.GetSession("Weekly")
         Dim Day2 As FieldInfo = GetType(c_Scheduling).GetField(Today)
-        Day2.SetValue(S.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = Now.AddHours(-2).ToString("HH:mm"), .StopTime = Now.AddMinutes(-1).ToString("HH:mm"), .Enabled = True})
+        Day2.SetValue(S.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = "00:00", .StopTime = "00:00", .Enabled = True})
         Sess_Mgr.EditSession(S)
         Sess_Mgr.AutoSession()
         Assert.False(SessionInstanceCount.Contains("Weekly"))
