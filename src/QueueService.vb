@@ -161,8 +161,8 @@ Leave:
 
 
         ' The octets are kept per working directory under the keys WorkingDirectory & "1" to "4".
-        ' They are seeded one below StartIP only on the first call, and later calls continue from the
-        ' stored position, the address last handed out.
+        ' They are seeded one below StartIP only on the first call, and later calls continue from
+        ' the stored position, the address last handed out.
         If PublicDeclares.IPLIST.ContainsKey(WorkingDirectory & "1") = False Then
             PublicDeclares.IPLIST.Add(WorkingDirectory & "1", pStartIP(0))
         End If

@@ -98,9 +98,9 @@ Public Class XmlDataService
                 End If
                 Return xmdFile
             Catch e As Exception
-                ' A locked file is recognised by the Windows or the Mono message text, and the loop then retries
-                ' at once with no delay until the lock clears. Any other error is logged and the
-                ' loop ends without Return, so the caller gets Nothing.
+                ' A locked file is recognised by the Windows or the Mono message text, and the loop
+                ' then retries at once with no delay until the lock clears. Any other error is logged
+                ' and the loop ends without Return, so the caller gets Nothing.
                 If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
             End Try
@@ -259,8 +259,8 @@ Public Class XmlDataService
                 ' The gate must be reset before retrying, or the restarted pass would wait forever
                 ' on its own Writing state.
                 SState = ServState.Idle
-                ' Two lock messages are accepted. Either one restarts the whole pass from the gate
-                ' and re-reads the hit count.
+                ' The Windows lock messages and Mono's are accepted. Any one restarts the whole pass
+                ' from the gate and re-reads the hit count.
                 If InStr(e.Message, "The process cannot access the file", CompareMethod.Text) > 0 Then Continue Do
                 If InStr(e.Message, " it is being used by another process.", CompareMethod.Text) > 0 Or InStr(e.Message, "Sharing violation", CompareMethod.Text) > 0 Then Continue Do
                 ELog.AddError(e, "None Provided")
