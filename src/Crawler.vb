@@ -94,7 +94,6 @@ Public Class Crawler
         bMore = True
 
         Do While bMore = True
-            Application.DoEvents()
             sBuffer = Nothing
 
             bRet = InternetReadFile(hFile, sBuffer, _
@@ -166,7 +165,6 @@ Public Class Crawler
 
             Do While charCount > 0
                 ' Append the characters read to the page text.
-                Application.DoEvents()
                 Dim tempString As New [String](read, 0, charCount)
                 sHTML = sHTML & tempString
                 charCount = readStream.Read(read, 0, 256)
@@ -288,8 +286,6 @@ Public Class Crawler
                         Dim u As String = hrefFromTag.Groups(0).Captures(0).ToString()
 
                         u = Regex.Replace(u, "'", "")
-
-                        Application.DoEvents()
 
                         u = Regex.Replace(u, Chr(34), "")
                         ' Drops the attribute name and '='. Example: href="a.html" becomes
@@ -535,7 +531,6 @@ Public Class Crawler
                     End If
 
                 End If
-                Application.DoEvents()
 
             Next
 
@@ -597,7 +592,6 @@ Public Class Crawler
                         If singleMatch(numAtt).Groups(0).Success Then
                             u = singleMatch(numAtt).Groups(0).Captures(0).ToString()
                             u = Regex.Replace(u, "'", "")
-                            Application.DoEvents()
                             u = Regex.Replace(u, Chr(34), "")
                             u = u.Substring(attributes(numAtt).Length + 1)
 
@@ -671,7 +665,6 @@ Public Class Crawler
 
 
                 End If
-                Application.DoEvents()
                 ' Advances for every tag, whether or not attributes were found, so slots stay
                 ' aligned with tags.
                 counter += 1
@@ -724,7 +717,6 @@ Public Class Crawler
                         Dim u As String = hrefFromTag.Groups(0).Captures(0).ToString()
 
                         u = Regex.Replace(u, "'", "")
-                        Application.DoEvents()
                         u = Regex.Replace(u, Chr(34), "")
                         u = u.Substring(attribute.Length + 1)
 
@@ -744,7 +736,6 @@ Public Class Crawler
                     End If
 
                 End If
-                Application.DoEvents()
 
             Next
 
@@ -1052,13 +1043,11 @@ Public Class Crawler
             Dim fullindData As DataService.DSIndexInfo
             fullindData = New DataService.DSIndexInfo
             fullindData = New DataService.DSIndexInfo
-            Application.DoEvents()
             Me.Status = "Sleeping"
             Dim startidx As System.DateTime = Now
             Dim elapsed As TimeSpan
 
             Do
-                Application.DoEvents()
                 elapsed = Now.Subtract(startidx)
             Loop Until elapsed.Milliseconds + (elapsed.Seconds * 1000) > COptions.ThreadTimeoutInterval
 
@@ -1308,7 +1297,6 @@ Public Class Crawler
                             ' Every slot is passed to AddImage, including slots whose Src stayed
                             ' empty. The title falls back to Alt when Title is empty.
                             For Count = 0 To ImageLinks.Length - 1
-                                Application.DoEvents()
                                 fullindData.Path = ImageLinks(Count).Src
                                 If ImageLinks(Count).Title <> "" Then
 
@@ -1339,7 +1327,6 @@ Public Class Crawler
 
                             Dim Count As Integer
                             For Count = 0 To ImageLinks.Length - 1
-                                Application.DoEvents()
                                 fullindData.Path = ImageLinks(Count).Src
                                 If ImageLinks(Count).Title <> "" Then
 
@@ -1356,7 +1343,6 @@ Public Class Crawler
                             Status = "Storing E-Mail Addresses..."
                             RaiseEvent StatusTextChanged()
                             For Each EmailString In aEmails
-                                Application.DoEvents()
                                 indData.EmailAddress = EmailString
                                 DS.AddEmail(indData)
                             Next
@@ -1389,7 +1375,6 @@ Public Class Crawler
 
                             Dim Count As Integer
                             For Count = 0 To ImageLinks.Length - 1
-                                Application.DoEvents()
                                 fullindData.Path = ImageLinks(Count).Src
                                 If ImageLinks(Count).Title <> "" Then
 
@@ -1412,7 +1397,6 @@ Public Class Crawler
 
                             Dim Count As Integer
                             For Count = 0 To ImageLinks.Length - 1
-                                Application.DoEvents()
                                 fullindData.Path = ImageLinks(Count).Src
                                 If ImageLinks(Count).Title <> "" Then
 
@@ -1443,7 +1427,6 @@ Public Class Crawler
 
                             Dim Count As Integer
                             For Count = 0 To ImageLinks.Length - 1
-                                Application.DoEvents()
                                 fullindData.Path = ImageLinks(Count).Src
                                 If ImageLinks(Count).Title <> "" Then
 
@@ -1463,7 +1446,6 @@ Public Class Crawler
                             GetPageEmailAddresses(pageUri, indData.Content, "a", "href", aEmails)
                             Dim badr As String
                             For Each badr In aEmails
-                                Application.DoEvents()
                                 indData.EmailAddress = badr
                                 DS.AddEmail(indData)
                             Next

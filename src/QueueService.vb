@@ -423,7 +423,6 @@ reget:
                 ' The message box waits for the user, so the crawl pauses here until it is
                 ' dismissed.
                 MsgBox("Unable to create queue " & Name, MsgBoxStyle.Exclamation, "Critical Error")
-                System.Windows.Forms.Application.DoEvents()
             End Try
 
 
@@ -467,9 +466,6 @@ reget:
                 For Each sURL In URLs
                     Console.WriteLine(sURL)
                     Try
-                        ' DoEvents keeps the form responsive while long URL lists are processed.
-                        Application.DoEvents()
-
                         MyURI = New Uri(sURL)
                         If MyURI.Host = "" Then Continue For
 
@@ -547,11 +543,9 @@ reget:
 
             Dim ErrorText As String = "In File " & PreviousSite & ".xml" & vbNewLine & "While Adding..." & vbNewLine
             For Each ListedURL As String In URLs
-                System.Windows.Forms.Application.DoEvents()
                 ErrorText += ListedURL & vbNewLine
             Next
             ELOG.AddError(E, ErrorText)
-            System.Windows.Forms.Application.DoEvents()
             Add = 3
 
         Catch S As XmlException

@@ -165,11 +165,9 @@ Public Class XmlDataService
             Dim iHit As Long
             Dim tmpIndex As Long
             Try
-                ' Callers share one UI thread. DoEvents lets a call entered from a message handler
-                ' finish and set SState back to Idle, so writes to the search files run one at a
-                ' time.
+                ' A call waits here until SState is back to Idle, so writes to the search files
+                ' run one at a time.
                 While SState <> ServState.Idle
-                    Application.DoEvents()
                 End While
                 SState = ServState.Writing
                 ' The incremented count is stored only when the URL is new, since the update path
@@ -197,7 +195,6 @@ Public Class XmlDataService
                         ' the hit count stays unchanged.
                         Exit Function
                     End If
-                    Application.DoEvents()
                 Next
                 Hits.Item(SelectedSession) = iHit
                 SState = ServState.Idle
@@ -284,7 +281,6 @@ Public Class XmlDataService
             Dim tmpIndex As Long
             Try
                 While SState <> ServState.Idle
-                    Application.DoEvents()
                 End While
                 SState = ServState.Writing
                 iHit = CLng(Hits.Item(SelectedSession))
@@ -304,7 +300,6 @@ Public Class XmlDataService
                         SState = ServState.Idle
                         Exit Function
                     End If
-                    Application.DoEvents()
                 Next
                 Hits.Item(SelectedSession) = iHit
                 If Not fExists Then
@@ -374,7 +369,6 @@ Public Class XmlDataService
             Dim tmpIndex As Long
             Try
                 While IState <> ServState.Idle
-                    Application.DoEvents()
                 End While
                 IState = ServState.Writing
                 iHit = CLng(ImageHits.Item(SelectedSession))
@@ -394,7 +388,6 @@ Public Class XmlDataService
                         IState = ServState.Idle
                         Exit Function
                     End If
-                    Application.DoEvents()
                 Next
                 ImageHits.Item(SelectedSession) = iHit
                 If Not fExists Then
@@ -451,7 +444,6 @@ Public Class XmlDataService
     Public Function AddImageOLD(ByVal windexinfo As DataService.DSIndexInfo)
         Try
             While IState <> ServState.Idle
-                Application.DoEvents()
             End While
             IState = ServState.Writing
             Dim iHit As Long
@@ -518,7 +510,6 @@ Public Class XmlDataService
             Dim iHit As Long
             Try
                 While EState <> ServState.Idle
-                    Application.DoEvents()
                 End While
                 EState = ServState.Writing
                 iHit = CLng(EmailHits.Item(SelectedSession))
@@ -537,7 +528,6 @@ Public Class XmlDataService
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
                     End If
-                    Application.DoEvents()
                 Next
                 ' Unlike the page and image paths, the e-mail count grows on every call, including
                 ' for addresses already stored.
@@ -583,7 +573,6 @@ Public Class XmlDataService
     ''' </summary>
     Public Function AddEmailOLD(ByVal windexinfo As DataService.DSIndexInfo)
         While EState <> ServState.Idle
-            Application.DoEvents()
         End While
         EState = ServState.Writing
         Dim iHit As Long
