@@ -157,11 +157,12 @@ Partial Public Class Add_Modify_Datasource
             'Add the key words
             Dim S As String
             For Each S In KeyWordMust.Lines
-                .KeywordMust.Add(S)
+                ' Blank lines, such as the one after the last loaded keyword, are no keywords.
+                If S <> "" Then .KeywordMust.Add(S)
             Next
 
             For Each S In KeywordNot.Lines
-                .KeywordNot.Add(S)
+                If S <> "" Then .KeywordNot.Add(S)
 
             Next
 
@@ -524,7 +525,8 @@ Partial Public Class Add_Modify_Datasource
                     ' going back.
                     FinSettings.Rtf = DisplaySettings()
                 Catch ex As Exception
-                    Stop
+                    ELog.AddError(ex, "None Provided")
+                    If Debugger.IsAttached Then Stop
                 End Try
                 l_6.ForeColor = Color.WhiteSmoke
                 PageCaption.Text = "Finished Collecting Information. Click the ""Finish"" button to continue."

@@ -439,12 +439,10 @@ Partial Public Class Add_Modify_Datasource
     End Sub
 
     ''' <summary>
-    ''' The dialog result is not checked. On cancel, SelectedPath keeps whatever it held before
-    ''' (initially empty), and that value is still copied into XMLPath.
+    ''' Only a folder picked with OK replaces XMLPath; a cancel keeps what was typed.
     ''' </summary>
     Private Sub LinkLabel9_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel9.LinkClicked
-        FolderBrowser.ShowDialog()
-        XMLPath.Text = FolderBrowser.SelectedPath
+        If FolderBrowser.ShowDialog() = DialogResult.OK Then XMLPath.Text = FolderBrowser.SelectedPath
     End Sub
 
     Private Sub CollectHomePageOnly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -29,10 +29,13 @@ Public Class Add_Modify_SiteExploreList
         ' creates a new list.
         If Mode = "Modify" Then
             If Me.TemplateName.Text <> "" And SiteList.Items.Count > 0 Then
+                ' A new name must not be taken by another list, as when adding.
+                If TemplateName.Text <> SiteListName AndAlso CheckSiteListName(TemplateName.Text) Then
+                    MsgBox("There is already a site list named """ & TemplateName.Text & """. Please use another name.", MsgBoxStyle.Information, "Name is use:")
+                    Exit Sub
+                End If
                 Me.Cursor = Cursors.WaitCursor
                 Me.Hide()
-                ' Passes both the old and new names, so a rename skips the duplicate-name check
-                ' used when adding.
                 ModifySiteList(SiteListName, TemplateName.Text, SiteList)
                 Me.Cursor = Cursors.Default
                 Me.Close()

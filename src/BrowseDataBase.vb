@@ -41,20 +41,19 @@ Public Class BrowseDataBase
   Private Sub ListView1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchResults.DoubleClick
     Dim SelectedRow As ListViewItem
     SelectedRow = SearchResults.SelectedItems(0)
+    Dim BusyIcon As Busy
     
     Try
       If DefaultBrowser = "" Then
-        Dim BusyIcon As Busy
-        Dim ClockThread As Thread
         BusyIcon = New Busy
-        ClockThread = New Thread(AddressOf BusyIcon.Show)
         Me.Cursor = Cursors.WaitCursor
-        ClockThread.Start()
+        ' The busy window is shown on this thread, which runs its messages and uses it below.
+        BusyIcon.Show()
         BusyIcon.Caption.Text = "Finding Browser. Please be patient."
         BusyIcon.Update()
 
         ' Takes the first iexplore.exe found anywhere under Program Files. If none is found, index
-        ' 0 throws and the Catch below ends the handler without opening anything.
+        ' 0 throws and the Catch below logs it and ends the handler without opening anything.
         MyExplore = My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.ProgramFiles, FileIO.SearchOption.SearchAllSubDirectories, "iexplore.exe")(0)
 
         ' DefaultBrowser is set only when a path was found, so later double-clicks reuse it and
@@ -65,8 +64,6 @@ Public Class BrowseDataBase
 
         Me.Cursor = Cursors.Default
         BusyIcon.Close()
-        ClockThread.Suspend()
-        ClockThread = Nothing
       End If
 
       ' Both the browser path and the address are quoted so spaces survive. Quotes inside the
@@ -74,7 +71,10 @@ Public Class BrowseDataBase
       ' second column.
       Shell("""" & DefaultBrowser & """ """ & SelectedRow.SubItems(1).Text.Replace("""", "%22") & """")
     Catch ex As Exception
-
+      ' The cursor and the busy window are restored on a failure too.
+      ELog.AddError(ex, "None Provided")
+      Me.Cursor = Cursors.Default
+      If Not IsNothing(BusyIcon) Then BusyIcon.Close()
     End Try
 
   End Sub

@@ -39,14 +39,18 @@ Public Class ComputerBrowser
                                 Case "Computer"
                                     NodeList.Nodes.Add(NodeLists)
                             End Select
+                            oEachComputer.Dispose()
                         Next
+                        aDC.Dispose()
                         '---------------------------------------------------------
                 End Select
+                oEachDomain.Dispose()
             Next
 
         Catch ex As Exception
             MsgBox("Error While Reading Directories")
         Finally
+            oAllDomains.Dispose()
             oAllDomains = Nothing
         End Try
 

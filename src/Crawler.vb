@@ -193,6 +193,8 @@ Public Class Crawler
             ' catch errors
             ELog.AddError(ex, "None Provided")
         Finally
+            ' The response is closed on an error too, so its connection goes back to the pool.
+            If Not IsNothing(Resp) Then Resp.Close()
             Req = Nothing
             Resp = Nothing
         End Try
@@ -478,7 +480,7 @@ Public Class Crawler
                                                                         Dim x As Int16
                                                                         Dim fFound As Boolean = False
                                                                         For x = 1 To links.Count
-                                                                            If tUri.Host = "http://" & links.Item(x) Then
+                                                                            If "http://" & tUri.Host = links.Item(x) Then
                                                                                 fFound = True
                                                                                 Exit For
                                                                             End If
@@ -499,11 +501,6 @@ Public Class Crawler
                                                                             Else
                                                                                 links.Add("http://" + tUri.Host, Nothing, Nothing, Nothing)
                                                                             End If
-                                                                        End If
-                                                                        If fFound = True Then
-
-                                                                        Else
-                                                                            links.Add("http://" + tUri.Host, Nothing, Nothing, Nothing)
                                                                         End If
 
 
@@ -566,7 +563,7 @@ Public Class Crawler
 
             For numAtt = 0 To attributes.Length - 1
                 ReDim Preserve patternMatchesTheHrefAttributeSubstringOnly(numAtt)
-                patternMatchesTheHrefAttributeSubstringOnly(numAtt) = String.Format("{0} *= *([^ >])*", attributes(numAtt).ToString)
+                patternMatchesTheHrefAttributeSubstringOnly(numAtt) = String.Format("{0} *= *(""[^""]*""|'[^']*'|[^ >]*)", attributes(numAtt).ToString)
             Next
 
             Dim singleMatch() As Match
@@ -612,7 +609,7 @@ Public Class Crawler
                                                 If InStr(LCase(u), "#", CompareMethod.Text) = 0 Then
 
                                                     If InStr(LCase(u), "javascript", CompareMethod.Text) = 0 Then
-                                                        sImageLinks(counter).Src = LCase(u).Replace("amp;", "&")
+                                                        sImageLinks(counter).Src = LCase(u).Replace("&amp;", "&")
 
                                                     End If
                                                 End If
@@ -633,7 +630,7 @@ Public Class Crawler
 
                                                             If InStr(LCase(u), "javascript", CompareMethod.Text) = 0 Then
 
-                                                                sImageLinks(counter).Src = LCase(u).Replace("amp;", "&")
+                                                                sImageLinks(counter).Src = LCase(u).Replace("&amp;", "&")
                                                             End If
                                                         End If
                                                     End If
@@ -958,8 +955,8 @@ Public Class Crawler
         'initilize the Image link array
         Dim ImgAttributes(2) As String
         ImgAttributes(0) = "src"
-        ImgAttributes(1) = "alt"
-        ImgAttributes(2) = "title"
+        ImgAttributes(1) = "title"
+        ImgAttributes(2) = "alt"
 
 
         Dim fReturn As Boolean
@@ -1049,7 +1046,7 @@ Public Class Crawler
 
             Do
                 elapsed = Now.Subtract(startidx)
-            Loop Until elapsed.Milliseconds + (elapsed.Seconds * 1000) > COptions.ThreadTimeoutInterval
+            Loop Until elapsed.TotalMilliseconds > COptions.ThreadTimeoutInterval
 
             RaiseEvent StatusTextChanged()
 

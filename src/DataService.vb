@@ -105,6 +105,7 @@ Public Class DataService
             DbSource = Nothing
 
         Catch ex As Exception
+            DbSource.Close()
             MsgBox("Error Opening SQL Servers Master Database" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             ELog.AddError(ex, "None Provided")
         Finally
@@ -128,6 +129,7 @@ Public Class DataService
             DbSourceCommand = Nothing
             DbSource = Nothing
         Catch ex As Exception
+            DbSource.Close()
             MsgBox("Error Creating Database" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Database Error")
             ELog.AddError(ex, "None Provided")
         End Try
@@ -207,6 +209,7 @@ Public Class DataService
         Dim h3 As ColumnHeader
         Dim Gotten2 As Boolean
         Dim res As Long
+        Dim rs3 As SqlDataReader
 
         Try
             Lv1.Columns.Clear()
@@ -250,7 +253,6 @@ Public Class DataService
                     ' The reader below is opened on the same DbCommand, so the command's
                     ' parameters must stay set until it is closed.
                     DbCommand.ExecuteNonQuery()
-                    Dim rs3 As SqlDataReader
                     rs3 = DbCommand.ExecuteReader()
                     If Not rs3.HasRows Then
                         Item1 = New ListViewItem
@@ -401,6 +403,8 @@ tag1:
             End If
 
         Catch ex As Exception
+            ' An open reader would block every later command on the shared connection.
+            If Not IsNothing(rs3) Then rs3.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
@@ -424,6 +428,7 @@ tag1:
         Dim h3 As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
         Dim res2 As Long
+        Dim rs3 As SqlDataReader
         Try
             Lv1.Columns.Clear()
             Select Case DatabaseSettings.DataCollectionMode
@@ -444,7 +449,6 @@ tag1:
                     DbCommand.Parameters.Clear()
                     DbCommand.Parameters.AddWithValue("@Find", If(Find, ""))
                     DbCommand.ExecuteNonQuery()
-                    Dim rs3 As SqlDataReader
                     rs3 = DbCommand.ExecuteReader()
                     If Not rs3.HasRows Then
                         Item1 = New ListViewItem
@@ -529,6 +533,8 @@ tag1:
 
 
         Catch ex As Exception
+            ' An open reader would block every later command on the shared connection.
+            If Not IsNothing(rs3) Then rs3.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
@@ -550,6 +556,7 @@ tag1:
         Dim h2 As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
         Dim res2 As Long
+        Dim rs3 As SqlDataReader
         Try
             Lv1.Columns.Clear()
             H = New ColumnHeader
@@ -563,7 +570,6 @@ tag1:
                     DbCommand.Parameters.Clear()
                     DbCommand.Parameters.AddWithValue("@Find", If(Find, ""))
                     DbCommand.ExecuteNonQuery()
-                    Dim rs3 As SqlDataReader
                     rs3 = DbCommand.ExecuteReader()
 
                     If Not rs3.HasRows Then
@@ -641,6 +647,8 @@ tag1:
             End If
 
         Catch ex As Exception
+            ' An open reader would block every later command on the shared connection.
+            If Not IsNothing(rs3) Then rs3.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
@@ -729,7 +737,7 @@ tag1:
                     ' overwritten, so the table keeps at most one row per URL from this path.
                     ' Every quote in a value is doubled so the text stays inside its literal. For
                     ' example, O'Neil is sent as O''Neil.
-                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Web Pages] WHERE URL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Web Pages] SET URL='" & wIndexInfo.Path.Replace("'", "''") & "', Title='" & wIndexInfo.Title.Replace("'", "''") & "', Keywords='" & wIndexInfo.Keywords.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate & "', Content='" & wIndexInfo.Content.Replace("'", "''") & "' WHERE URL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_Web Pages] (URL,Title,Keywords,IndexDate,Content)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.Title.Replace("'", "''") & "','" & wIndexInfo.Keywords.Replace("'", "''") & "','" & wIndexInfo.IndexDate & "','" & wIndexInfo.Content.Replace("'", "''") & "');"
+                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Web Pages] WHERE URL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Web Pages] SET URL='" & wIndexInfo.Path.Replace("'", "''") & "', Title='" & wIndexInfo.Title.Replace("'", "''") & "', Keywords='" & wIndexInfo.Keywords.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate.ToString("s") & "', Content='" & wIndexInfo.Content.Replace("'", "''") & "' WHERE URL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_Web Pages] (URL,Title,Keywords,IndexDate,Content)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.Title.Replace("'", "''") & "','" & wIndexInfo.Keywords.Replace("'", "''") & "','" & wIndexInfo.IndexDate.ToString("s") & "','" & wIndexInfo.Content.Replace("'", "''") & "');"
 
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
@@ -755,9 +763,9 @@ tag1:
             Select Case DatabaseSettings.DataServiceProvider
                 Case Database_Settings.enum_DataBaseType.MSSQL, Database_Settings.enum_DataBaseType.ACCESS
                     ' Path, Title and Keywords must not be Nothing, because String.Replace is
-                    ' called on each. IndexDate is turned into text with the current culture's
-                    ' date format, and SQL Server has to parse that text.
-                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Web Pages] WHERE URL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Web Pages] SET URL='" & wIndexInfo.Path.Replace("'", "''") & "', Title='" & wIndexInfo.Title.Replace("'", "''") & "', Keywords='" & wIndexInfo.Keywords.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate & "' WHERE URL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_WEB PAGES] (URL,Title,Keywords,IndexDate)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.Title.Replace("'", "''") & "','" & wIndexInfo.Keywords.Replace("'", "''") & "','" & wIndexInfo.IndexDate & "');"
+                    ' called on each. IndexDate is sent as sortable ISO text ("s"), which SQL
+                    ' Server reads the same way whatever the client's culture.
+                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Web Pages] WHERE URL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Web Pages] SET URL='" & wIndexInfo.Path.Replace("'", "''") & "', Title='" & wIndexInfo.Title.Replace("'", "''") & "', Keywords='" & wIndexInfo.Keywords.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate.ToString("s") & "' WHERE URL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_WEB PAGES] (URL,Title,Keywords,IndexDate)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.Title.Replace("'", "''") & "','" & wIndexInfo.Keywords.Replace("'", "''") & "','" & wIndexInfo.IndexDate.ToString("s") & "');"
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
                 Case Database_Settings.enum_DataBaseType.XML
@@ -784,7 +792,7 @@ tag1:
                     ' Upsert keyed on IMAGEURL: an image already stored under the same URL gets
                     ' its date and title replaced. Title goes through the Replace function rather
                     ' than String.Replace.
-                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Images] WHERE IMAGEURL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Images] SET IMAGEURL='" & wIndexInfo.Path.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate & "', Title='" & Replace(wIndexInfo.Title, "'", "''") & "' WHERE IMAGEURL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_Images] (IMAGEURL,IndexDate, Title)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.IndexDate & "','" & Replace(wIndexInfo.Title, "'", "''") & "');"
+                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_Images] WHERE IMAGEURL = '" & wIndexInfo.Path.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_Images] SET IMAGEURL='" & wIndexInfo.Path.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate.ToString("s") & "', Title='" & Replace(wIndexInfo.Title, "'", "''") & "' WHERE IMAGEURL='" & wIndexInfo.Path.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_Images] (IMAGEURL,IndexDate, Title)  values ('" & wIndexInfo.Path.Replace("'", "''") & "','" & wIndexInfo.IndexDate.ToString("s") & "','" & Replace(wIndexInfo.Title, "'", "''") & "');"
 
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
@@ -807,7 +815,7 @@ tag1:
             Select Case DatabaseSettings.DataServiceProvider
                 Case Database_Settings.enum_DataBaseType.ACCESS, Database_Settings.enum_DataBaseType.MSSQL
 
-                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] WHERE EMAILADDRESS = '" & wIndexInfo.EmailAddress.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] SET EMAILADDRESS='" & wIndexInfo.EmailAddress.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate & "' WHERE EMAILADDRESS='" & wIndexInfo.EmailAddress.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] (EMAILADDRESS,IndexDate)  values ('" & wIndexInfo.EmailAddress.Replace("'", "''") & "','" & wIndexInfo.IndexDate & "');"
+                    qstr = "IF EXISTS(SELECT * FROM [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] WHERE EMAILADDRESS = '" & wIndexInfo.EmailAddress.Replace("'", "''") & "') UPDATE [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] SET EMAILADDRESS='" & wIndexInfo.EmailAddress.Replace("'", "''") & "', IndexDate='" & wIndexInfo.IndexDate.ToString("s") & "' WHERE EMAILADDRESS='" & wIndexInfo.EmailAddress.Replace("'", "''") & "' ELSE INSERT INTO [" & DatabaseSettings.BaseTableName & "_EMAIL ADDRESSES] (EMAILADDRESS,IndexDate)  values ('" & wIndexInfo.EmailAddress.Replace("'", "''") & "','" & wIndexInfo.IndexDate.ToString("s") & "');"
                     DbCommand.CommandText = qstr
                     DbCommand.ExecuteNonQuery()
                 Case Database_Settings.enum_DataBaseType.XML

@@ -133,8 +133,9 @@ Public Class Database_Settings
                     Str_connString = "Data Source=" & Prop_ServerName & ";Integrated Security=SSPI;Initial Catalog=" & Prop_DatabaseName & ";"
 
                 Case enum_SQLAuthenticationMode.SQL
-                    ' SQL mode puts the user name and password into the string exactly as stored.
-                    Str_connString = "Server=" & Prop_ServerName & ";Database=" & Prop_DatabaseName & ";User=" & Prop_UserName & ";Pwd=" & Prop_Password & ";"
+                    ' SQL mode puts the user name and password into the string in double quotes, any
+                    ' quote in them doubled, so a ; or = in them stays part of the value.
+                    Str_connString = "Server=" & Prop_ServerName & ";Database=" & Prop_DatabaseName & ";User=""" & Replace(Prop_UserName, """", """""") & """;Pwd=""" & Replace(Prop_Password, """", """""") & """;"
 
             End Select
             ' If the mode is neither Windows nor SQL, no branch runs and the property returns

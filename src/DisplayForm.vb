@@ -392,8 +392,10 @@ Public Class DisplayForm
 
 
         Catch eX As Exception
-            ' Failures are only logged; the user sees no message.
+            ' Failures are only logged; the user sees no message. A connection opened for the
+            ' search is closed here too.
             ELog.AddError(eX, "None Provided")
+            If ds1.DatabaseSettings.DataServiceProvider = Database_Settings.enum_DataBaseType.MSSQL Then ds1.CloseSQL()
         End Try
     End Sub
 
@@ -443,10 +445,11 @@ Public Class DisplayForm
 
     Private Sub SearchResults_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchResults.DoubleClick
         Dim li As ListViewItem = SearchResults.SelectedItems.Item(0)
+        Dim TempBrowse As Busy
         Try
             ' Once DefaultBrowser holds a path, later clicks skip the scan.
             If DefaultBrowser = vbNullString Then
-                Dim TempBrowse As Busy = New Busy()
+                TempBrowse = New Busy()
                 Dim FoundFile As String
                 Cursor = Cursors.WaitCursor
                 TempBrowse.Show()
@@ -455,7 +458,7 @@ Public Class DisplayForm
                 ' it returns.
                 TempBrowse.Update()
                 ' Scans the whole Program Files tree and takes the first match. If nothing is
-                ' found, Item(0) throws and the Catch below swallows it. DefaultBrowser then stays
+                ' found, Item(0) throws and the Catch below logs it. DefaultBrowser then stays
                 ' empty, and the next double-click scans again.
                 FoundFile = My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.ProgramFiles, _
                     Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, _
@@ -472,7 +475,10 @@ Public Class DisplayForm
             ' spaces.
             Shell(DefaultBrowser & " """ & li.SubItems(1).Text.Replace("""", "%22") & """", AppWinStyle.NormalFocus)
         Catch eX As Exception
-
+            ' The cursor and the busy window are restored on a failure too.
+            ELog.AddError(eX, "None Provided")
+            Cursor = Cursors.Default
+            If Not IsNothing(TempBrowse) Then TempBrowse.Close()
         End Try
     End Sub
 
@@ -587,10 +593,11 @@ Public Class DisplayForm
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        Dim TempBrowse As Busy
         Try
             If DefaultBrowser = vbNullString Then
                 Dim FoundFile As String
-                Dim TempBrowse As Busy = New Busy()
+                TempBrowse = New Busy()
                 Cursor = Cursors.WaitCursor
                 TempBrowse.Show()
                 TempBrowse.Caption.Text = "Finding Browser. Please be patient."
@@ -606,7 +613,10 @@ Public Class DisplayForm
             End If
 
             Shell(DefaultBrowser & " http://www.crawlerhome.example/", AppWinStyle.NormalFocus)
-        Catch
+        Catch eX As Exception
+            ELog.AddError(eX, "None Provided")
+            Cursor = Cursors.Default
+            If Not IsNothing(TempBrowse) Then TempBrowse.Close()
         End Try
     End Sub
 

@@ -27,7 +27,8 @@ Public Class ErrorLOG
         Dim xmlElem1 As XmlElement
         Dim xmlAT As XmlAttribute
         ' A missing or unreadable log lands in the Catch below, which replaces it with an empty
-        ' one and records this error again with Notes set to "LOG RESET".
+        ' one and records this error again with Notes set to "LOG RESET", once: if that fails too,
+        ' the error is dropped.
         Try
             Xml = New XmlDocument
             Xml.Load(Application.StartupPath & "\Data\ErrorLog.XML")
@@ -57,7 +58,7 @@ Public Class ErrorLOG
             Xml.Save(Application.StartupPath & "\Data\ErrorLog.XML")
         Catch
             ResetErrorLog()
-            AddError(MyException, "LOG RESET")
+            If Notes <> "LOG RESET" Then AddError(MyException, "LOG RESET")
         End Try
 
     End Function

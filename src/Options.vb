@@ -33,7 +33,7 @@ Public Class Options
                 InetDLTimeoutLabel.Text = "Downloads will timeout after " & InetDLTimeOut.Value / 1000 & " second."
             Case CType(30000, Integer)
                 InetDLTimeoutLabel.Text = "Downloads will not timeout."
-            Case Is > 1000
+            Case Else
                 InetDLTimeoutLabel.Text = "Downloads will timeout after " & InetDLTimeOut.Value / 1000 & " seconds."
         End Select
     End Sub

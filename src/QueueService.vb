@@ -91,7 +91,7 @@ Public Class QueueService
                         Dim FoundEnd As Boolean = False
 
                         'first check if it's the start of the document
-                        If InStr(MyLines(X), "<Addreses>", CompareMethod.Text) > 0 Or InStr(MyLines(X), "<?xml", CompareMethod.Text) > 0 Then
+                        If InStr(MyLines(X), "<Addresses>", CompareMethod.Text) > 0 Or InStr(MyLines(X), "<?xml", CompareMethod.Text) > 0 Then
                             NoProblem = True
                         End If
 
@@ -145,7 +145,7 @@ Leave:
         Catch ex As Exception
             ELOG.AddError(ex, "None Provided")
             ' Stop breaks into the debugger when one is attached.
-            Stop
+            If Debugger.IsAttached Then Stop
         End Try
 
     End Function
@@ -189,9 +189,9 @@ Leave:
         End If
         'increment after each run
         Bit4 += 1
-        If Bit4 = 255 Then Bit4 = 0 : Bit3 += 1
-        If Bit3 = 255 Then Bit3 = 0 : Bit2 += 1
-        If Bit2 = 255 Then Bit2 = 0 : Bit1 += 1
+        If Bit4 > 255 Then Bit4 = 0 : Bit3 += 1
+        If Bit3 > 255 Then Bit3 = 0 : Bit2 += 1
+        If Bit2 > 255 Then Bit2 = 0 : Bit1 += 1
         ' These whole first octets are skipped by moving to the next one, so no 10.x, 169.x or
         ' 172.x address is produced.
         If Bit1 = 0 Then Bit1 += 1
@@ -574,6 +574,7 @@ getanother:
 
     Public Function GetURL() As String
         SyncLock QueueLock
+        Dim Tries As Integer = 0
 getanother:
         Dim xRoot As XmlElement
         Dim xNode As XmlElement
@@ -620,8 +621,11 @@ getanother:
 
         Catch E As Exception
             ELOG.AddError(E, "None Provided")
-            ' Any failure is logged and the whole selection starts again, with no retry limit.
-            GoTo getanother
+            ' Any failure is logged and the whole selection starts again, three times at most;
+            ' then the queue answers "Empty".
+            Tries += 1
+            If Tries < 3 Then GoTo getanother
+            Return "Empty"
         End Try
 
         End SyncLock

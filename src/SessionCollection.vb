@@ -67,7 +67,7 @@ Public Class SessionCollection
 		Dim ereroFromThread As Exception
 
 		Try
-			For intCounter = 0 To UBound(OpenSessions)
+			For intCounter = 0 To CrawlerCount
 				' Option Compare Text makes this match ignore case.
 				If OpenSessions(intCounter).SessionName = SessionName Then
 					For IIntCounter = 0 To UBound(OpenSessions(intCounter).WebCrawlers)
@@ -83,7 +83,7 @@ Public Class SessionCollection
 							' keeps the busy window responsive meanwhile.
 							Do While OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.IsStopped = False
 								strTimeLimit = Now.Subtract(DTtimeStarted)
-								If strTimeLimit.Seconds >= 45 Then
+								If strTimeLimit.TotalSeconds >= 45 Then
 									Exit Do
 								End If
 								Application.DoEvents()
@@ -108,6 +108,7 @@ Public Class SessionCollection
 			Next
 
 		Catch ereroFromThread
+			ELog.AddError(ereroFromThread, "None Provided")
 		Finally
 			' The busy window always closes, even after an error.
 			frmBusy.Close()
@@ -118,7 +119,7 @@ Public Class SessionCollection
 	Public Function GetStatus(ByVal SessionName As String, ByVal WORKER As Integer) As String
 		Dim strRetVal As String = ""
 		Dim intCounter As Short
-		For intCounter = 0 To UBound(OpenSessions)
+		For intCounter = 0 To CrawlerCount
 			' If several sessions share the name, the last one's status is returned. If none
 			' match, the result is "".
 			If OpenSessions(intCounter).SessionName = SessionName Then

@@ -191,9 +191,10 @@ Public Class SessionList
                 B.Caption.Text = "Resetting " & ListBox1.SelectedItem
                 B.Update()
                 Try
-                    ' Any failure here, including in Kill, skips the remaining steps and is only
-                    ' logged.
-                    Kill(Application.StartupPath & "\Queues\" & ListBox1.SelectedItem & "\*.*")
+                    ' An empty or missing queue folder has nothing to delete and is refilled all the
+                    ' same. Any other failure skips the remaining steps and is only logged.
+                    System.IO.Directory.CreateDirectory(Application.StartupPath & "\Queues\" & ListBox1.SelectedItem)
+                    If Dir(Application.StartupPath & "\Queues\" & ListBox1.SelectedItem & "\*.*") <> "" Then Kill(Application.StartupPath & "\Queues\" & ListBox1.SelectedItem & "\*.*")
                     Dim QS As New QueueService
                     Dim S As CrawlerSession = Sess_Mgr.GetSession(ListBox1.SelectedItem)
                     QS.WorkingDirectory = S.Name

@@ -29,9 +29,9 @@ Public Class SessionManager
 
             'add the session name attribute to the session node
             attrib = xmldoc.CreateAttribute("Name")
-            ' Values are assigned through InnerXml, so they are parsed as markup. Text holding a
-            ' bare & or < is not valid here and makes the assignment throw.
-            attrib.InnerXml = .Name
+            ' Typed text is assigned through InnerText, so a & or < in it is stored escaped and
+            ' read back as typed. Numbers and enums go through InnerXml.
+            attrib.InnerText = .Name
             sess.Attributes.Append(attrib)
 
             'add the crawler node and its attributes
@@ -86,7 +86,7 @@ Public Class SessionManager
                 Else
                     strsite = strsite & "/"
                 End If
-                xnode.InnerXml = strsite
+                xnode.InnerText = strsite
                 crawler.AppendChild(xnode)
             Next i
 
@@ -102,7 +102,7 @@ Public Class SessionManager
 
             'add server
             xnode = xmldoc.CreateElement("Server")
-            xnode.InnerXml = .DataService.ServerName
+            xnode.InnerText = .DataService.ServerName
 
             attrib = xmldoc.CreateAttribute("AuthenticationMode")
             attrib.InnerXml = CStr(.DataService.SQLAuthenticationMode)
@@ -111,22 +111,22 @@ Public Class SessionManager
 
             'add database
             xnode = xmldoc.CreateElement("Database")
-            xnode.InnerXml = .DataService.DataBaseName
+            xnode.InnerText = .DataService.DataBaseName
             crawler.AppendChild(xnode)
 
             'add base table
             xnode = xmldoc.CreateElement("BaseTable")
-            xnode.InnerXml = .DataService.BaseTableName
+            xnode.InnerText = .DataService.BaseTableName
             crawler.AppendChild(xnode)
 
             'add user name
             xnode = xmldoc.CreateElement("UserName")
-            xnode.InnerXml = .DataService.UserName
+            xnode.InnerText = .DataService.UserName
             crawler.AppendChild(xnode)
 
             'add password
             xnode = xmldoc.CreateElement("Password")
-            xnode.InnerXml = .DataService.Password
+            xnode.InnerText = .DataService.Password
             crawler.AppendChild(xnode)
 
             'add the DataService node to the session node
@@ -137,7 +137,7 @@ Public Class SessionManager
             ' StorageFolder still lands inside DataService because crawler is the same element
             ' already attached to sess. Appending a node that is already in the tree moves it
             ' rather than copying it, so Session keeps a single DataService.
-            xnode.InnerXml = .DataService.StorageFolder
+            xnode.InnerText = .DataService.StorageFolder
 
             'add the StorageFolder node to the DataService node
             crawler.AppendChild(xnode)
@@ -159,13 +159,13 @@ Public Class SessionManager
             Dim j As Short
             For j = 1 To CShort(.KeywordMust.Count)
                 xnode = xmldoc.CreateElement("KeyMust")
-                xnode.InnerXml = CStr(.KeywordMust(j))
+                xnode.InnerText = CStr(.KeywordMust(j))
                 crawler.AppendChild(xnode)
             Next j
 
             For j = 1 To CShort(.KeywordNot.Count)
                 xnode = xmldoc.CreateElement("KeyNot")
-                xnode.InnerXml = CStr(.KeywordNot(j))
+                xnode.InnerText = CStr(.KeywordNot(j))
                 crawler.AppendChild(xnode)
             Next j
 
@@ -301,9 +301,8 @@ Public Class SessionManager
         xmldoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         Dim parent As XmlElement = xmldoc.DocumentElement
-        ' The session must already exist. Otherwise sess is Nothing and RemoveAll throws. A name
-        ' containing an apostrophe ends the XPath string literal and breaks the query.
-        Dim sess As XmlElement = CType(parent.SelectSingleNode("//Sessions/Session[@Name = '" & s_Session.Name & "']"), XmlElement)
+        ' The session must already exist. Otherwise sess is Nothing and RemoveAll throws.
+        Dim sess As XmlElement = CType(parent.SelectSingleNode("//Sessions/Session[@Name = " & Tools.XPathLiteral(s_Session.Name) & "]"), XmlElement)
 
         With s_Session
 
@@ -313,7 +312,7 @@ Public Class SessionManager
 
             'add the session name attribute to the session node
             attrib = xmldoc.CreateAttribute("Name")
-            attrib.InnerXml = NewName
+            attrib.InnerText = NewName
             sess.Attributes.Append(attrib)
 
             'add the crawler node and its attributes
@@ -371,7 +370,7 @@ Public Class SessionManager
                 Else
                     strSite = strSite & "/"
                 End If
-                xnode.InnerXml = strSite
+                xnode.InnerText = strSite
                 crawler.AppendChild(xnode)
             Next i
             ' The queue gets SiteList as passed in, without the trailing slashes added to the
@@ -390,7 +389,7 @@ Public Class SessionManager
 
             'add server
             xnode = xmldoc.CreateElement("Server")
-            xnode.InnerXml = .DataService.ServerName
+            xnode.InnerText = .DataService.ServerName
             attrib = xmldoc.CreateAttribute("AuthenticationMode")
             attrib.InnerXml = CStr(.DataService.SQLAuthenticationMode)
             xnode.Attributes.Append(attrib)
@@ -398,22 +397,22 @@ Public Class SessionManager
 
             'add database
             xnode = xmldoc.CreateElement("Database")
-            xnode.InnerXml = .DataService.DataBaseName
+            xnode.InnerText = .DataService.DataBaseName
             crawler.AppendChild(xnode)
 
             'add base table
             xnode = xmldoc.CreateElement("BaseTable")
-            xnode.InnerXml = .DataService.BaseTableName
+            xnode.InnerText = .DataService.BaseTableName
             crawler.AppendChild(xnode)
 
             'add user name
             xnode = xmldoc.CreateElement("UserName")
-            xnode.InnerXml = .DataService.UserName
+            xnode.InnerText = .DataService.UserName
             crawler.AppendChild(xnode)
 
             'add password
             xnode = xmldoc.CreateElement("Password")
-            xnode.InnerXml = .DataService.Password
+            xnode.InnerText = .DataService.Password
             crawler.AppendChild(xnode)
 
             'add the DataService node to the session node
@@ -421,7 +420,7 @@ Public Class SessionManager
 
             'add the storageFolder node to the DataService node
             xnode = xmldoc.CreateElement("StorageFolder")
-            xnode.InnerXml = .DataService.StorageFolder
+            xnode.InnerText = .DataService.StorageFolder
 
             'add the StorageFolder node to the DataService node
             crawler.AppendChild(xnode)
@@ -441,13 +440,13 @@ Public Class SessionManager
             Dim j As Short
             For j = 1 To CShort(.KeywordMust.Count)
                 xnode = xmldoc.CreateElement("KeyMust")
-                xnode.InnerXml = CStr(.KeywordMust(j))
+                xnode.InnerText = CStr(.KeywordMust(j))
                 crawler.AppendChild(xnode)
             Next j
 
             For j = 1 To CShort(.KeywordNot.Count)
                 xnode = xmldoc.CreateElement("KeyNot")
-                xnode.InnerXml = CStr(.KeywordNot(j))
+                xnode.InnerText = CStr(.KeywordNot(j))
                 crawler.AppendChild(xnode)
             Next j
 
@@ -575,13 +574,13 @@ Public Class SessionManager
         parent = xmlDoc.DocumentElement
         ' XPath string equality is case-sensitive. Option Compare Text does not apply to it, so
         ' the name must match the stored text exactly.
-        sess = parent.SelectSingleNode("//Sessions/Session[@Name = '" & SessionName & "']")
+        sess = parent.SelectSingleNode("//Sessions/Session[@Name = " & Tools.XPathLiteral(SessionName) & "]")
 
         Dim s_Session As New CrawlerSession
 
         With s_Session
             'grab general crawler info
-            .Name = sess.Attributes("Name").InnerXml
+            .Name = sess.Attributes("Name").InnerText
             .CrawlerMode = CType(sess("Crawler").Attributes("Mode").InnerXml, CrawlerSession.enum_CrawlerMode)
             .LastIPAddress = sess("Crawler").Attributes("LastIP").InnerXml
             .StartIP = sess("Crawler").Attributes("StartIP").InnerXml
@@ -595,30 +594,30 @@ Public Class SessionManager
             xnodelist = (sess("Crawler").SelectNodes("Site"))
             For Each xnode In xnodelist
                 ' Sites come back with the trailing slash that AddSession and EditSession stored.
-                .SiteList.Add(xnode.InnerXml)
+                .SiteList.Add(xnode.InnerText)
             Next xnode
 
             'grab dataservice info
             .DataService.DataServiceProvider = CType(sess("DataService").Attributes("Type").InnerXml, Database_Settings.enum_DataBaseType)
-            .DataService.ServerName = sess("DataService")("Server").InnerXml
+            .DataService.ServerName = sess("DataService")("Server").InnerText
             .DataService.SQLAuthenticationMode = CType(sess("DataService")("Server").Attributes("AuthenticationMode").InnerXml, Database_Settings.enum_SQLAuthenticationMode)
-            .DataService.DataBaseName = sess("DataService")("Database").InnerXml
-            .DataService.BaseTableName = sess("DataService")("BaseTable").InnerXml
-            .DataService.UserName = sess("DataService")("UserName").InnerXml
-            .DataService.Password = sess("DataService")("Password").InnerXml()
-            .DataService.StorageFolder = sess("DataService")("StorageFolder").InnerXml()
+            .DataService.DataBaseName = sess("DataService")("Database").InnerText
+            .DataService.BaseTableName = sess("DataService")("BaseTable").InnerText
+            .DataService.UserName = sess("DataService")("UserName").InnerText
+            .DataService.Password = sess("DataService")("Password").InnerText
+            .DataService.StorageFolder = sess("DataService")("StorageFolder").InnerText
             ' Read from the Session level, matching where it is written.
             .DataService.DataCollectionMode = CType(sess("DataCollectionMode").InnerXml, Database_Settings.enum_DataCollectionMode)
 
             'grab filtering info the keywords
             xnodelist = sess("Filtering").SelectNodes("KeyMust")
             For Each xnode In xnodelist
-                .KeywordMust.Add(xnode.InnerXml)
+                .KeywordMust.Add(xnode.InnerText)
             Next xnode
 
             xnodelist = sess("Filtering").SelectNodes("KeyNot")
             For Each xnode In xnodelist
-                .KeywordNot.Add(xnode.InnerXml)
+                .KeywordNot.Add(xnode.InnerText)
             Next xnode
             .RemoveScripts = CBool(sess("Filtering")("RemoveScripts").InnerXml)
             .RemoveHtmlTags = CBool(sess("Filtering")("RemoveHTMLTAGS").InnerXml)
@@ -661,8 +660,7 @@ Public Class SessionManager
         Return s_Session
     End Function
     ''' <summary>
-    ''' Returns whether a Session with this name is in the file. Only this lookup passes the name
-    ''' through Tools.XmlEncode before building the XPath.
+    ''' Returns whether a Session with this name is in the file.
     ''' </summary>
     Public Function SessionExists(ByVal SessionName As String) As Boolean
         Dim xmlDoc As New XmlDocument
@@ -672,7 +670,7 @@ Public Class SessionManager
 
         parent = xmlDoc.DocumentElement
         Console.WriteLine(Tools.XmlEncode(SessionName))
-        sess = CType(parent.SelectSingleNode("//Sessions/Session[@Name = '" & Tools.XmlEncode(SessionName) & "']"), XmlElement)
+        sess = CType(parent.SelectSingleNode("//Sessions/Session[@Name = " & Tools.XPathLiteral(SessionName) & "]"), XmlElement)
 
         ' No match gives False rather than an exception.
         If IsNothing(sess) = True Then
@@ -699,7 +697,7 @@ Public Class SessionManager
         For Each xNode In xNodeList
             ' Every Session must carry a Name attribute, or this line throws
             ' NullReferenceException.
-            Sessions.Add(xNode.Attributes("Name").InnerXml)
+            Sessions.Add(xNode.Attributes("Name").InnerText)
         Next xNode
         xNode = Nothing
         xNodeList = Nothing
@@ -716,7 +714,7 @@ Public Class SessionManager
         xmlDoc.Load(Application.StartupPath & "\Data\Sessions.xml")
 
         parent = xmlDoc.DocumentElement
-        sess = CType(parent.SelectSingleNode("//Sessions/Session[@Name = '" & SessionName & "']"), XmlElement)
+        sess = CType(parent.SelectSingleNode("//Sessions/Session[@Name = " & Tools.XPathLiteral(SessionName) & "]"), XmlElement)
 
         ' No match returns False and leaves the file unsaved.
         If IsNothing(sess) = True Then
@@ -740,10 +738,10 @@ Public Class SessionManager
         Dim sessions As Collection = GetSessionList()
         Dim StartTime, endTime As Date
         Dim Capable As Boolean
-        ' The Try wraps the whole loop and the Catch is empty. An exception from one session, such
-        ' as bad time text, silently skips every session after it for this call.
-        Try
+        ' An exception from one session, such as bad time text, is logged and the loop goes on with
+        ' the next session.
             For Each Value As String In sessions
+            Try
                 ' Reset per session, so a day that is not enabled never starts the session.
                 Capable = False
                 Dim S_sess As CrawlerSession = GetSession(Value)
@@ -755,7 +753,7 @@ Public Class SessionManager
                                 If .Scheduling.Monday.Enabled = True Then
                                     Capable = True
                                     ' CDate parses with the current culture. Empty or unparseable
-                                    ' text throws, which lands in the Catch above.
+                                    ' text throws, which lands in the Catch below.
                                     StartTime = CDate(.Scheduling.Monday.StartTime)
                                     endTime = CDate(.Scheduling.Monday.StopTime)
                                 End If
@@ -809,20 +807,20 @@ Public Class SessionManager
                                 End If
                             End If
                         End If
-                        ' This runs for every running session in weekly mode, whether or not today
-                        ' is enabled. For example, with Stop "17:00", at 17:00:01 the check is
-                        ' 61200 < 61201, so the session is ended.
-                        If PublicDeclares.SessionInstanceCount.Contains(Value) = True Then
+                        ' This runs for every running session in weekly mode whose day today is
+                        ' enabled, so endTime is today's. For example, with Stop "17:00", at
+                        ' 17:00:01 the check is 61200 < 61201, so the session is ended.
+                        If Capable = True AndAlso PublicDeclares.SessionInstanceCount.Contains(Value) = True Then
                             If endTime.TimeOfDay.TotalSeconds < Now.TimeOfDay.TotalSeconds Then
                                 PublicDeclares.GStats.EndSession(Value)
                             End If
                         End If
                     End If
                 End With
+            Catch ex As Exception
+                ELog.AddError(ex, "None Provided")
+            End Try
             Next Value
-        Catch ex As Exception
-
-        End Try
     End Function
 
 End Class

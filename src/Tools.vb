@@ -104,6 +104,7 @@ Module Tools
         Dim strCHName As String
 
         Try
+            myIP = System.Net.Dns.GetHostEntry(IPAddress)
             'Print the host name and the alias name
             Console.WriteLine("Host Names:")
             For Each hostChar As Char In myIP.HostName
@@ -118,6 +119,7 @@ Module Tools
                 Console.WriteLine(h)
 
             Next
+            Return myIP.HostName
         Catch ex As Exception
             Return ""
         End Try
@@ -225,7 +227,7 @@ Module Tools
             CheckEXT = FileType.Audio
         End If
 
-        If InStr(1, LCase(m_FileName), ".ra") > 0 Then
+        If InStr(1, LCase(m_FileName), ".ra") > 0 And InStr(1, LCase(m_FileName), ".raw") = 0 Then
             CheckEXT = FileType.Audio
         End If
 
@@ -266,7 +268,7 @@ Module Tools
             CheckEXT = FileType.Video
         End If
 
-        If InStr(1, LCase(m_FileName), ".wm") > 0 Then
+        If InStr(1, LCase(m_FileName), ".wm") > 0 And InStr(1, LCase(m_FileName), ".wma") = 0 Then
             CheckEXT = FileType.Video
         End If
 
@@ -481,7 +483,8 @@ Module Tools
 
             Dim node As XmlNode = m_X.CreateElement("SERVERADDRESS")
             n.AppendChild(node)
-            node = m_X.CreateElement("")
+            m_X.DocumentElement.AppendChild(n)
+            m_X.Save(Application.StartupPath + "\Data\DBINFO.XML")
 
             If IsNothing(n) = False Then
                 Return True
@@ -501,8 +504,8 @@ Module Tools
     ''' Returns the string with the five XML special characters replaced by entities.
     ''' </summary>
     Public Function XmlEncode(ByVal MyStr As String) As String
-        MyStr = MyStr.Replace("'", "&apos;")
         MyStr = MyStr.Replace("&", "&amp;")
+        MyStr = MyStr.Replace("'", "&apos;")
         MyStr = MyStr.Replace("""", "&quot;")
         MyStr = MyStr.Replace(">", "&gt;")
         MyStr = MyStr.Replace("<", "&lt;")
@@ -511,11 +514,21 @@ Module Tools
 
     Public Function XmlDecode(ByVal MyStr As String) As String
         MyStr = MyStr.Replace("&apos;", "'")
-        MyStr = MyStr.Replace("&amp;", "&")
         MyStr = MyStr.Replace("&quot;", """")
         MyStr = MyStr.Replace("&gt;", ">")
         MyStr = MyStr.Replace("&lt;", "<")
+        MyStr = MyStr.Replace("&amp;", "&")
         Return MyStr
+    End Function
+
+    ''' <summary>
+    ''' Returns the text as an XPath string literal: in apostrophes, in quotes when it holds an
+    ''' apostrophe, or joined with concat() when it holds both.
+    ''' </summary>
+    Public Function XPathLiteral(ByVal MyStr As String) As String
+        If InStr(MyStr, "'") = 0 Then Return "'" & MyStr & "'"
+        If InStr(MyStr, """") = 0 Then Return """" & MyStr & """"
+        Return "concat('" & MyStr.Replace("'", "', ""'"", '") & "')"
     End Function
 
     ''' <summary>

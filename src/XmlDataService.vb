@@ -58,10 +58,11 @@ Public Class XmlDataService
                     found = True
                 End If
             Next
-            ' Only a new name triggers the recount. Re-selecting a known session keeps
-            ' DocumentCount as it is, and the image and e-mail counts are never recounted here.
+            ' The files are recounted on every selection, as the workers of several sessions share
+            ' this object, and the image and e-mail files are counted the same way.
             If Not found Then
                 OpenSessions.Add(value)
+            End If
                 DocumentCount = 0
                 Dim fil As String = Dir(value & "_SEARCH_*.XML", FileAttribute.Normal)
                 ' The first Dir call has already returned one match, and each pass fetches the
@@ -74,7 +75,18 @@ Public Class XmlDataService
                         DocumentCount += 1
                     End If
                 Loop
-            End If
+            ImgDocumentCount = 0
+            fil = Dir(value & "_IMAGES_*.XML", FileAttribute.Normal)
+            Do While fil <> ""
+                fil = Dir()
+                If fil <> "" Then ImgDocumentCount += 1
+            Loop
+            EmDocumentCount = 0
+            fil = Dir(value & "_EMAIL_*.XML", FileAttribute.Normal)
+            Do While fil <> ""
+                fil = Dir()
+                If fil <> "" Then EmDocumentCount += 1
+            Loop
             SelectedSession = value
         End Set
     End Property
@@ -180,7 +192,7 @@ Public Class XmlDataService
                 For tmpIndex = 0 To DocumentCount
                     xmdFile = OpenSearchDoc(SelectedSession, tmpIndex)
                     xmeElement = xmdFile.DocumentElement
-                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL ='" & wIndexInfo.Path & "']")
+                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL =" & Tools.XPathLiteral(wIndexInfo.Path) & "]")
                     DocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
@@ -288,7 +300,7 @@ Public Class XmlDataService
                 For tmpIndex = 0 To DocumentCount
                     xmdFile = OpenSearchDoc(SelectedSession, tmpIndex)
                     xmeElement = xmdFile.DocumentElement
-                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL ='" & wIndexInfo.Path & "']")
+                    xmeElemDoc = xmeElement.SelectSingleNode("/Pages/Page[@URL =" & Tools.XPathLiteral(wIndexInfo.Path) & "]")
                     DocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
@@ -377,7 +389,7 @@ Public Class XmlDataService
                     xmdFile = OpenImageDoc(SelectedSession, tmpIndex)
                     xmeElement = xmdFile.DocumentElement
                     ' An existing image keeps its URL, and only Title and Date are updated.
-                    xmeElemDoc = xmeElement.SelectSingleNode("/Images/Image[@URL ='" & wIndexInfo.Path & "']")
+                    xmeElemDoc = xmeElement.SelectSingleNode("/Images/Image[@URL =" & Tools.XPathLiteral(wIndexInfo.Path) & "]")
                     ImgDocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
@@ -456,7 +468,7 @@ Public Class XmlDataService
             Dim xmeElemImages As XmlElement = XmlImageElements.Item(SelectedSession)
             Dim xmatmpAttr As XmlAttribute
 
-            xmeElement = xmeElemImages.SelectSingleNode("/Images/Image[@URL = '" & windexinfo.Path & "']")
+            xmeElement = xmeElemImages.SelectSingleNode("/Images/Image[@URL = " & Tools.XPathLiteral(windexinfo.Path) & "]")
 
             xmeElemDoc = xmdFile.CreateElement("Image")
 
@@ -477,7 +489,7 @@ Public Class XmlDataService
             Else
                 xmeElement.Attributes("Title").InnerText = windexinfo.Title
                 xmeElement.Attributes("Date").InnerText = windexinfo.IndexDate
-                xmeElement.Attributes("URL").InnerText = windexinfo.Keywords
+                xmeElement.Attributes("URL").InnerText = windexinfo.Path
                 xmeElemImages.ReplaceChild(xmeElement, xmeElement)
             End If
 
@@ -490,6 +502,7 @@ Public Class XmlDataService
             If iHit Mod 25 = 0 Then
             End If
         Catch e As Exception
+            IState = ServState.Idle
             ELog.AddError(e, "None Provided")
         End Try
 
@@ -521,9 +534,8 @@ Public Class XmlDataService
                     xmeElement = xmdFile.DocumentElement
                     ' Matching is on the element's full text, and XPath compares case-sensitively
                     ' whatever Option Compare Text says. Addresses differing only in case are
-                    ' therefore stored separately. An address containing an apostrophe breaks the
-                    ' expression, so the error is logged and nothing is written.
-                    xmeElemDoc = xmeElement.SelectSingleNode("/EmailAddresses/Email[.='" & wIndexInfo.EmailAddress & "']")
+                    ' therefore stored separately.
+                    xmeElemDoc = xmeElement.SelectSingleNode("/EmailAddresses/Email[.=" & Tools.XPathLiteral(wIndexInfo.EmailAddress) & "]")
                     EmDocumentIndex = tmpIndex
                     If Not IsNothing(xmeElemDoc) Then
                         fExists = True
@@ -576,7 +588,7 @@ Public Class XmlDataService
         End While
         EState = ServState.Writing
         Dim iHit As Long
-        iHit = CLng(ImageHits.Item(SelectedSession))
+        iHit = CLng(EmailHits.Item(SelectedSession))
         iHit += 1
 
         Dim xmeElement As XmlElement
@@ -585,10 +597,10 @@ Public Class XmlDataService
         Dim xmeElemEmails As XmlElement = XmlEmailElements.Item(SelectedSession)
 
         Try
-            xmeElement = xmeElemEmails.SelectSingleNode("/EmailAddresses/Email[.='" & windexinfo.EmailAddress & "']")
+            xmeElement = xmeElemEmails.SelectSingleNode("/EmailAddresses/Email[.=" & Tools.XPathLiteral(windexinfo.EmailAddress) & "]")
 
             xmeElemEmail = xmdFile.CreateElement("Email")
-            xmeElemEmail.InnerXml = windexinfo.EmailAddress
+            xmeElemEmail.InnerText = windexinfo.EmailAddress
 
             If IsNothing(xmeElement) Then
                 xmeElemEmails.AppendChild(xmeElemEmail)
@@ -603,6 +615,7 @@ Public Class XmlDataService
             If iHit Mod 25 = 0 Then
             End If
         Catch e As Exception
+            EState = ServState.Idle
             ELog.AddError(e, "None Provided")
         End Try
     End Function
