@@ -30,7 +30,8 @@ Public Class CrawlTests
         Assert.Contains("plums", Home("Content").InnerText)
         Assert.DoesNotContain("scriptword", Home("Content").InnerText)
         Assert.DoesNotContain("<", Home("Content").InnerText)
-        Assert.NotNull(TestData.Store(S, "IMAGES").SelectSingleNode("Image[@URL='" & TestSite.Root & "tree.png']"))
+        Assert.Equal("orchard tree", TestData.Store(S, "IMAGES").SelectSingleNode("Image[@URL='" & TestSite.Root & "tree.png']/@Title").Value)
+        Assert.NotNull(TestData.Store(S, "IMAGES").SelectSingleNode("Image[@URL='" & TestSite.Root & "shell.gif?size=1&kind=2']"))
         Assert.NotNull(TestData.Store(S, "EMAIL").SelectSingleNode("Email[.='nuts@orchard.example']"))
         Assert.Equal(2, GStats.SessionPageCount("Orchard"))
         Assert.False(Site.Asked("/bad.html"))
@@ -105,6 +106,20 @@ Public Class CrawlTests
     End Sub
 
     <Fact>
+    Public Sub ToolsTellFileKindsNameHostsEncodeTextAndRecordDataSources()
+        Assert.Equal(FileType.Audio, Tools.CheckEXT("http://a.example/song.wma"))
+        Assert.NotEqual("", Tools.IPToHostName("127.0.0.1"))
+        Assert.Equal("Tom&apos;s &amp; Co", Tools.XmlEncode("Tom's & Co"))
+        File.WriteAllText(Application.StartupPath & "/Data/DBINFO.XML", "<INFO></INFO>")
+        Try
+            Assert.Empty(TestData.Answering(DialogResult.OK, Sub() Tools.CreateDataSource("Orchard")))
+            Assert.True(Tools.CheckDataSourceName("Orchard"))
+        Finally
+            File.Delete(Application.StartupPath & "/Data/DBINFO.XML")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IpDiscoveryWalksTheRangeFromItsStartToItsEnd()
         Dim Q As New QueueService
         Q.CurSession = New CrawlerSession
@@ -114,6 +129,12 @@ Public Class CrawlTests
         Assert.Equal("http://127.0.0.2/", Q.GetIPAddress())
         Assert.Equal("http://127.0.0.3/", Q.GetIPAddress())
         Assert.Equal("Empty", Q.GetIPAddress())
+        Assert.Equal("Empty", Q.GetIPAddress())
+        Q.CurSession.StartIP = "127.0.0.254"
+        Q.CurSession.EndIP = "127.0.0.255"
+        Q.WorkingDirectory = "Top"
+        Assert.Equal("http://127.0.0.254/", Q.GetIPAddress())
+        Assert.Equal("http://127.0.0.255/", Q.GetIPAddress())
         Assert.Equal("Empty", Q.GetIPAddress())
     End Sub
 
@@ -140,5 +161,20 @@ Public Class CrawlTests
         Links.Add("http://a.example/3")
         Q.Add(Links)
         Assert.Equal("http://a.example/3", Q.GetURL())
+
+        Links = New Collection
+        Links.Add("http://b.example/1")
+        Q.Add(Links)
+        File.Delete(Application.StartupPath & "/Queues/Marks/bexample.xml")
+        Dim Missing As Threading.Tasks.Task(Of String) = Threading.Tasks.Task.Run(Function() Q.GetURL())
+        Assert.True(Missing.Wait(20000))
+        Assert.Equal("Empty", Missing.Result)
+
+        Dim Broken As String = Application.StartupPath & "/Queues/Marks/broken.xml"
+        File.WriteAllLines(Broken, {"<?xml version=""1.0"" encoding=""utf-8""?>", "<Addresses>", "  <Link Status=""New"" URL=""http://c.example/1"">http://c.example/1</Link>", "  <Link Status=""Ne"})
+        Q.RepairQueue(Broken, QueueService.QueueType.Site)
+        Dim Repaired As New XmlDocument
+        Repaired.Load(Broken)
+        Assert.Equal("http://c.example/1", Repaired.SelectSingleNode("/Addresses/Link/@URL").Value)
     End Sub
 End Class

@@ -82,6 +82,32 @@ Public Class SearchTests
         Assert.Equal("Crawl Home Again", Pages("Page").GetAttribute("Title"))
         Assert.Equal("Only quinces now.", Pages("Page")("Content").InnerText)
         Assert.Equal(CStr(#1/2/2030#), Pages("Page").GetAttribute("Date"))
+
+        ' An address with an apostrophe is updated in place too.
+        Dim Quoted As New DataService.DSIndexInfo With {.Title = "Tom's", .Path = "http://orchard.example/tom's.html", .Keywords = "N/A", .Content = "Plums.", .IndexDate = Now}
+        Store.AddFull(Quoted)
+        Store.AddFull(Quoted)
+        Assert.Equal(1, TestData.Store(S, "SEARCH").SelectNodes("Page[@Title=""Tom's""]").Count)
+
+        ' So is a page in a later file of a session met again after another session's add.
+        Dim Later As String = Path.Combine(S.DataService.StorageFolder, "Again_SEARCH_1.XML")
+        File.WriteAllText(Later, "<Pages><Page URL=""http://orchard.example/late.html"" Title=""Late"" Keywords="""" Date=""""><Content /></Page></Pages>")
+        xDs = New XmlDataService
+        Store.AddFull(Quoted)
+        Collected("Other", Database_Settings.enum_DataCollectionMode.Full_Text_Only)
+        Store.AddFull(New DataService.DSIndexInfo With {.Title = "Later", .Path = "http://orchard.example/late.html", .Keywords = "N/A", .Content = "Late plums.", .IndexDate = Now})
+        Dim LaterPages As New XmlDocument
+        LaterPages.Load(Later)
+        Assert.Equal("Later", LaterPages.SelectSingleNode("/Pages/Page/@Title").Value)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedAddOfTheOlderKindLeavesLaterImageAndAddressAddsFree()
+        xDs.SessionName = Path.Combine(Path.GetTempPath(), "selraro-old")
+        xDs.AddImageOLD(New DataService.DSIndexInfo With {.Path = "http://orchard.example/old.png"})
+        xDs.AddEmailOLD(New DataService.DSIndexInfo With {.EmailAddress = "old@orchard.example"})
+        Assert.True(Threading.Tasks.Task.Run(Sub() Collected("After", Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses)).Wait(20000))
+        Assert.Equal({"grower@orchard.example"}, TestData.Search("After", "E-Mail Addresses", "grower"))
     End Sub
 
     <Fact>
@@ -95,7 +121,25 @@ Public Class SearchTests
         Store.AddLight(New DataService.DSIndexInfo With {.Title = "Odd", .Path = "http://orchard.example/a b""c.html", .Keywords = "N/A", .IndexDate = Now})
         TestData.Search("Open", "Text", "odd")
         Form_Display.SearchResults.Items(0).Selected = True
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form_Display.SearchResults, New Object() {EventArgs.Empty})
+        Dim DoubleClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+        ' With no browser found the busy window closes and the cursor comes back, here and in the
+        ' collected-data browser.
+        DefaultBrowser = ""
+        DoubleClick.Invoke(Form_Display.SearchResults, New Object() {EventArgs.Empty})
+        TestData.ClickLink(Form_Display.LinkLabel3)
+        Assert.Equal(Cursors.Default, Form_Display.Cursor)
+        Dim Browse As New BrowseDataBase
+        Browse.Show()
+        Browse.SearchResults.Items.Add(New ListViewItem({"Odd", "http://orchard.example/odd.html"})).Selected = True
+        DoubleClick.Invoke(Browse.SearchResults, New Object() {EventArgs.Empty})
+        Assert.Equal(Cursors.Default, Browse.Cursor)
+        Browse.Close()
+        Assert.Empty(Application.OpenForms.OfType(Of Busy)())
+        Assert.Contains("<ERROR", File.ReadAllText(Application.StartupPath & "/Data/ErrorLog.XML"))
+
+        DefaultBrowser = "mono " & Path.Combine(Application.StartupPath, "BrowserStub.exe")
+        DoubleClick.Invoke(Form_Display.SearchResults, New Object() {EventArgs.Empty})
         Assert.True(TestData.WaitFor(Function() File.Exists(Log), 20))
         Assert.Equal("http://orchard.example/a b%22c.html", File.ReadAllText(Log).Trim())
     End Sub

@@ -6,7 +6,7 @@ Imports System.IO
 ''' </summary>
 Public Class SessionTests
     Implements IDisposable
-    Private Folder As String = Path.Combine(Path.GetTempPath(), "selraro-wizard-" & Guid.NewGuid().ToString("N"))
+    Private Folder As String = Path.Combine(Path.GetTempPath(), "selraro-wizard-&-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         TestData.Reset()
@@ -38,7 +38,7 @@ Public Class SessionTests
     <Fact>
     Public Sub WizardFinishSavesTheSessionSeedsItsQueueAndSummarisesIt()
         Dim F As Add_Modify_Datasource = OpenWizard()
-        F.SessionName.Text = "Garden"
+        F.SessionName.Text = "Tom's Garden"
         Assert.Empty(NextPage(F))
         F.SelectedCrawlerMode.SelectedIndex = 1
         F.SiteResAddSite.Text = TestSite.Root
@@ -59,12 +59,12 @@ Public Class SessionTests
         Assert.Empty(NextPage(F))
         F.KeyWordMust.Text = "walnuts"
         Assert.Empty(NextPage(F))
-        Assert.Contains("Garden", F.FinSettings.Text)
+        Assert.Contains("Tom's Garden", F.FinSettings.Text)
         Assert.Contains("walnuts", F.FinSettings.Text)
         Assert.Contains(Folder, F.FinSettings.Text)
         Assert.Empty(NextPage(F))
 
-        Dim S As CrawlerSession = Sess_Mgr.GetSession("Garden")
+        Dim S As CrawlerSession = Sess_Mgr.GetSession("Tom's Garden")
         Assert.Equal(CrawlerSession.enum_CrawlerMode.SiteRestricted, S.CrawlerMode)
         Assert.Equal(TestSite.Root, S.SiteList(1))
         Assert.Equal(Folder, S.DataService.StorageFolder)
@@ -74,7 +74,7 @@ Public Class SessionTests
         Assert.Equal("17:03", S.Scheduling.Wednesday.StopTime)
         Assert.Equal("walnuts", S.KeywordMust(1))
         Dim Master As New XmlDocument
-        Master.Load(Application.StartupPath & "/Queues/Garden/MasterQueue.Xml")
+        Master.Load(Application.StartupPath & "/Queues/Tom's Garden/MasterQueue.Xml")
         Assert.Equal("127001", Master.SelectSingleNode("/Hosts/Host[@Status='0']").InnerText)
     End Sub
 
@@ -134,9 +134,14 @@ Public Class SessionTests
         Change.SiteListName = "Fruit"
         Change.Show()
         Assert.Equal(1, Change.SiteList.Items.Count)
+        Again.TemplateName.Text = "Nuts"
+        TestData.Click(Again.Button2)
+        Change.TemplateName.Text = "Nuts"
+        Assert.Contains("There is already a site list named", TestData.Answering(DialogResult.OK, Sub() TestData.Click(Change.Button2)).Single())
         Change.TemplateName.Text = "Fruits"
         Change.SiteList.Items.Add("http://b.example/")
         TestData.Click(Change.Button2)
+        Tools.RemoveSiteList("Nuts")
 
         Dim F As Add_Modify_Datasource = OpenWizard()
         Form_SiteList = New SiteList_Template
@@ -159,7 +164,7 @@ Public Class SessionTests
 
     <Fact>
     Public Sub SessionListModifiesRenamesResetsAndRemovesSessions()
-        TestData.SaveSession("Old", TestSite.Root & "index.html")
+        TestData.SaveSession("Old", Sub(C) C.KeywordMust.Add("walnuts"), TestSite.Root & "index.html")
         Form_SessionList = New SessionList
         Form_SessionList.Show()
 
@@ -177,6 +182,7 @@ Public Class SessionTests
             Assert.Empty(NextPage(F))
         Next
         Assert.Equal({"New"}, Form_SessionList.ListBox1.Items.Cast(Of String).ToArray())
+        Assert.Equal({"walnuts"}, Sess_Mgr.GetSession("New").KeywordMust.Cast(Of String).ToArray())
         Assert.True(Directory.Exists(Application.StartupPath & "/Queues/New"))
         Assert.False(Directory.Exists(Application.StartupPath & "/Queues/Old"))
 
@@ -188,6 +194,11 @@ Public Class SessionTests
         Dim Host As New XmlDocument
         Host.Load(Application.StartupPath & "/Queues/New/127001.xml")
         Assert.Equal("New", Host.SelectSingleNode("/Addresses/Link/@Status").Value)
+        For Each QueueFile As String In Directory.GetFiles(Application.StartupPath & "/Queues/New")
+            File.Delete(QueueFile)
+        Next
+        TestData.Answering(DialogResult.Yes, Sub() TestData.ClickLink(Form_SessionList.LinkLabel1))
+        Assert.True(File.Exists(Application.StartupPath & "/Queues/New/127001.xml"))
 
         Form_SessionList.ListBox1.SelectedItem = "New"
         TestData.Answering(DialogResult.Yes, Sub() TestData.ClickLink(Form_SessionList.LinkLabel3))
@@ -205,6 +216,9 @@ Public Class SessionTests
         Assert.Equal(750, COptions.ThreadTimeoutInterval)
         Assert.Equal(29000, COptions.InternetResourceTimeout)
         Form_Options.Listbox1.SelectedIndex = 4
+        Form_Options.InetDLTimeOut.Value = 500
+        GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form_Options.InetDLTimeOut, New Object() {EventArgs.Empty})
+        Assert.Equal("Downloads will timeout after 0.5 seconds.", Form_Options.InetDLTimeoutLabel.Text)
 
         Dim B As New banlist
         B.Show()

@@ -6,6 +6,8 @@ Imports System.IO
 Public Class SqlTests
     Implements IDisposable
     Public Const Server As String = "127.0.0.1,14330"
+    ' The password tests/run gives the stand-in; its ; = and & must reach the server as typed.
+    Public Const Password As String = "stub;pass=word&"
     Private Database As String = "crawl" & Guid.NewGuid().ToString("N").Substring(0, 8)
     Private Site As New TestSite
 
@@ -31,7 +33,7 @@ Public Class SqlTests
         D.ServerName = Server
         D.SQLAuthenticationMode = Database_Settings.enum_SQLAuthenticationMode.SQL
         D.UserName = "sa"
-        D.Password = "stub-password"
+        D.Password = Password
         D.DataBaseName = DatabaseName
         Return D
     End Function
@@ -51,7 +53,7 @@ Public Class SqlTests
         F.SQLAuthentication2.Checked = True
         F.Server.Text = Server
         F.UserName.Text = "sa"
-        F.Password.Text = "stub-password"
+        F.Password.Text = Password
         F.DatabaseName.Text = Database
         TestData.Click(F.NextButton)
         F.DataCollectionMode.SelectedIndex = Mode
@@ -65,13 +67,13 @@ Public Class SqlTests
     Public Sub WizardBrowsesAndCreatesDatabasesAndFinishCreatesTheSessionsTables()
         Form_AddModifyDataSource = New Add_Modify_Datasource
         Form_AddModifyDataSource.Show()
-        Form_CreateDatabase = New CreateNewDatabase With {.SQLServer = Server, .User = "sa", .Password = "stub-password"}
+        Form_CreateDatabase = New CreateNewDatabase With {.SQLServer = Server, .User = "sa", .Password = Password}
         Form_CreateDatabase.Show()
         Form_CreateDatabase.NewName.Text = Database & "b"
         TestData.Click(Form_CreateDatabase.CreateButton)
         Assert.Equal(Database & "b", Form_AddModifyDataSource.DatabaseName.Text)
 
-        Form_DBBrowser = New DataBaseBrowser With {.AuthenticationMode = Database_Settings.enum_SQLAuthenticationMode.SQL, .SQLSERVER = Server, .USERNAME = "sa", .Password = "stub-password"}
+        Form_DBBrowser = New DataBaseBrowser With {.AuthenticationMode = Database_Settings.enum_SQLAuthenticationMode.SQL, .SQLSERVER = Server, .USERNAME = "sa", .Password = Password}
         Form_DBBrowser.Show()
         Assert.Contains(Database & "b", Form_DBBrowser.DBList.Items.Cast(Of String))
         Form_DBBrowser.DBList.SelectedItem = Database
@@ -97,7 +99,7 @@ Public Class SqlTests
 
         Assert.Equal({"Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"}, TestData.Search("Sql", "Text", "plums").Select(Function(R) Left(R, Len("Crawl Home|" & TestSite.Root & "index.html|plums and cherries.</p>"))).ToArray())
         Assert.Equal("1 Matches Found...", Form_Display.ResCount.Text)
-        Assert.Equal(2, TestData.Search("Sql", "Images", TestSite.Root).Length)
+        Assert.Equal(3, TestData.Search("Sql", "Images", TestSite.Root).Length)
         Assert.Equal({"nuts@orchard.example"}, TestData.Search("Sql", "E-Mail Addresses", "nuts"))
         Assert.Equal({"No Matches Found"}, TestData.Search("Sql", "Text", "zebra"))
         Assert.Equal(2L, DS.GlobalRecordCount())

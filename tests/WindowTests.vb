@@ -41,6 +41,7 @@ Public Class WindowTests
     <Fact>
     Public Sub AddAndRemoveWorkersThenCloseTheSelectedSession()
         SaveBusySession("Wide")
+        Assert.Equal("", OpenInstances.GetStatus("Wide", 0))
         Form_Display.StartCrawler("Wide", 3)
         Assert.True(TestData.WaitFor(Function() Running("Wide") = 3))
         GStats.UpdateStats(Form_Display.ListView1)
@@ -66,6 +67,18 @@ Public Class WindowTests
     <Fact>
     Public Sub WeeklyScheduleStartsASessionInsideTodaysWindowAndEndsItAfterwards()
         Dim Today As String = Now.DayOfWeek.ToString()
+        ' A running session whose day is off today, and one whose times cannot be read, are
+        ' passed over.
+        SaveBusySession("Manual", Sub(C)
+                                      C.Workers = 1
+                                      C.Scheduling.Mode = c_Scheduling.SchedulingMode.WeeklySchedule
+                                  End Sub)
+        Form_Display.StartCrawler("Manual", 1)
+        Assert.True(TestData.WaitFor(Function() SessionInstanceCount.Contains("Manual")))
+        SaveBusySession("Unreadable", Sub(C)
+                                          C.Scheduling.Mode = c_Scheduling.SchedulingMode.WeeklySchedule
+                                          GetType(c_Scheduling).GetField(Today).SetValue(C.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = "soon", .StopTime = "later", .Enabled = True})
+                                      End Sub)
         SaveBusySession("Weekly", Sub(C)
                                       C.Workers = 1
                                       C.Scheduling.Mode = c_Scheduling.SchedulingMode.WeeklySchedule
@@ -80,6 +93,9 @@ Public Class WindowTests
         Day2.SetValue(S.Scheduling, New c_Scheduling.StartStopTime With {.StartTime = "00:00", .StopTime = "00:00", .Enabled = True})
         Sess_Mgr.EditSession(S)
         Sess_Mgr.AutoSession()
+        Assert.True(SessionInstanceCount.Contains("Manual"))
+        Assert.False(SessionInstanceCount.Contains("Unreadable"))
+        GStats.EndSession("Manual")
         Assert.False(SessionInstanceCount.Contains("Weekly"))
         Assert.Equal(CShort(-1), OpenInstances.CrawlerCount)
     End Sub
@@ -95,6 +111,15 @@ Public Class WindowTests
         Viewer.Show()
         Assert.Equal("disk on fire", Viewer.ListView1.Items(0).Text)
         Viewer.Close()
+
+        ' A log that can be neither read nor written drops the error instead of retrying forever.
+        File.Delete(Application.StartupPath & "/Data/ErrorLog.XML")
+        Directory.CreateDirectory(Application.StartupPath & "/Data/ErrorLog.XML")
+        Try
+            ELog.AddError(New Exception("nowhere to write"))
+        Finally
+            Directory.Delete(Application.StartupPath & "/Data/ErrorLog.XML")
+        End Try
     End Sub
 
     <Fact>
