@@ -21,7 +21,6 @@ Public Class ComputerBrowser
 
             For Each oEachDomain In oAllDomains.Children
 
-                Dim NodeListing As New TreeNode(oEachDomain.Name)
                 ' Option Compare Text makes these class-name matches case-insensitive. Entries of
                 ' any other class are skipped.
                 Select Case oEachDomain.SchemaClassName

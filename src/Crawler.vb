@@ -972,8 +972,6 @@ Public Class Crawler
         dTable.Columns.Add("URL", GetType(String))
 
         Dim gLinks As New Collection
-        Dim Emails(2) As Microsoft.VisualBasic.Collection
-        Emails(2) = New Microsoft.VisualBasic.Collection
         Dim aEmails As New Microsoft.VisualBasic.Collection
 
         Me.CrawlerMode = Me.Session.CrawlerMode

@@ -79,7 +79,6 @@ Public Class DataService
     ''' reading fails, the error is shown and logged, and temp may still be Nothing when returned.
     ''' </summary>
     Public Function ListDatabases() As Collection
-        Dim DbName As String
         Dim DbSource As New SqlConnection
         Dim DbSourceCommand As New SqlCommand
         Dim DbSourceReader As SqlDataReader
@@ -199,14 +198,12 @@ Public Class DataService
     ''' check below.
     ''' </summary>
     Public Function Search(ByVal Find As String, ByRef Lv1 As ListView) As Long
-        Dim ItemFound As Boolean
         Dim QStr As String
         Dim Item1 As ListViewItem
 
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H1 As ColumnHeader
         Dim h2 As ColumnHeader
-        Dim h3 As ColumnHeader
         Dim Gotten2 As Boolean
         Dim res As Long
         Dim rs3 As SqlDataReader
@@ -287,10 +284,8 @@ Public Class DataService
                     rs3.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
-                    Dim path As String
                     Dim p1 As XmlNodeList
                     Dim x1 As Long
-                    Dim ItemAdded As Boolean
                     Dim indexPath As String
 
                     indexPath = "//Pages/*"
@@ -418,14 +413,11 @@ tag1:
     ''' other modes leave the list without columns.
     ''' </summary>
     Public Function SearchImg(ByVal Find As String, ByRef Lv1 As ListView) As Long
-        Dim ItemFound As Boolean
         Dim QStr As String
         Dim Item1 As ListViewItem
 
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H As System.Windows.Forms.ColumnHeader
-        Dim h2 As System.Windows.Forms.ColumnHeader
-        Dim h3 As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
         Dim res2 As Long
         Dim rs3 As SqlDataReader
@@ -471,10 +463,8 @@ tag1:
                     rs3.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
-                    Dim path As String
                     Dim p1 As XmlNodeList
                     Dim x1 As Long
-                    Dim ItemAdded As Boolean
                     Dim indexPath As String
 
                     ' Image nodes carry Title and URL as attributes.
@@ -547,13 +537,11 @@ tag1:
     ''' Matches e-mail addresses only; a single column fills the whole list width.
     ''' </summary>
     Public Function SearchEM(ByVal Find As String, ByRef Lv1 As ListView) As Long
-        Dim ItemFound As Boolean
         Dim QStr As String
         Dim Item1 As ListViewItem
 
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H As System.Windows.Forms.ColumnHeader
-        Dim h2 As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
         Dim res2 As Long
         Dim rs3 As SqlDataReader
@@ -590,10 +578,8 @@ tag1:
                     rs3.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
-                    Dim path As String
                     Dim p1 As XmlNodeList
                     Dim x1 As Long
-                    Dim ItemAdded As Boolean
                     Dim indexPath As String
 
                     indexPath = "//EmailAddresses/*"
@@ -665,13 +651,10 @@ tag1:
         Dim QStr As String
 
         Dim DirEntry As String
-        Dim path As String
         Dim p1 As XmlNodeList
         Dim indexPath As String
         Dim temps As CrawlerSession
 
-        Dim x1 As Long
-        Dim ItemAdded As Boolean
         Dim coll As Collection
         Dim v As Object
         ' The return value is built in the function name, starting from zero.
@@ -724,7 +707,6 @@ tag1:
 #Region "DataServices"
     Public Function AddFull(ByVal wIndexInfo As DSIndexInfo)
         Dim qstr As String
-        Dim a10 As String
 
         Select Case DatabaseSettings.DataServiceProvider
             ' ACCESS takes the same T-SQL text and the same DbCommand as MSSQL.
@@ -758,7 +740,6 @@ tag1:
     Public Function AddLight(ByVal wIndexInfo As DSIndexInfo)
 
         Dim qstr As String
-        Dim a10 As String
         Try
             Select Case DatabaseSettings.DataServiceProvider
                 Case Database_Settings.enum_DataBaseType.MSSQL, Database_Settings.enum_DataBaseType.ACCESS
@@ -783,7 +764,6 @@ tag1:
 
     Public Function AddImage(ByVal wIndexInfo As DSIndexInfo)
         Dim qstr As String
-        Dim a10 As String
 
         ' Images with an empty Path are skipped for both stores.
         If wIndexInfo.Path <> "" Then
@@ -808,7 +788,6 @@ tag1:
 #Region "AddEmail"
     Public Function AddEmail(ByVal wIndexInfo As DSIndexInfo)
         Dim qstr As String
-        Dim a10 As String
 
         ' Empty addresses are skipped. Re-adding an existing address only refreshes its IndexDate.
         If Not wIndexInfo.EmailAddress = "" Then

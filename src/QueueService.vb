@@ -225,7 +225,6 @@ reget:
         Dim xRoot As XmlElement
         Dim xNode As XmlElement
         Dim qDoc As New XmlDocument
-        Dim xAtt As XmlAttribute
         Dim xNodes As XmlNodeList
 
         Try
@@ -272,7 +271,6 @@ reget:
             xRoot = Nothing
             xNode = Nothing
             xNodes = Nothing
-            xAtt = Nothing
         End Try
 
     End Function
@@ -456,7 +454,6 @@ reget:
         Dim xAtt As XmlAttribute
         Dim sURL As String
         Dim qDoc As New XmlDocument
-        Dim dt As New DataTable
         Dim ExistsSite As Boolean
         Dim PreviousSite As String
 
@@ -564,7 +561,6 @@ reget:
             xNode = Nothing
             xAtt = Nothing
             PreviousSite = Nothing
-            dt = Nothing
 
         End Try
 

@@ -470,7 +470,6 @@ Module Tools
 
     Public Function CreateDataSource(ByVal Name As String)
         Dim m_X As New XmlDocument
-        Dim nS As XmlElement
         Dim n As XmlNode
         Dim mX As XmlAttribute
         Try
@@ -495,7 +494,6 @@ Module Tools
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error Checking Database Info Name.")
         Finally
             m_X = Nothing
-            nS = Nothing
             n = Nothing
         End Try
     End Function
@@ -659,7 +657,6 @@ Module Tools
         m_X.Load(Application.StartupPath + "\Data\SiteTemplate.xml")
         Dim m_Root As XmlElement = m_X.DocumentElement
         Dim m_node As XmlNode = m_Root.SelectSingleNode("//SiteTemplates/SiteList[@Name = '" & SiteName & "']")
-        Dim m_nodeList As XmlNodeList
 
         For Each theNode As XmlNode In m_node.ChildNodes
             If Not SiteList.Items.Contains(theNode.InnerXml) Then
@@ -668,7 +665,6 @@ Module Tools
         Next
         m_X = Nothing
         m_Root = Nothing
-        m_nodeList = Nothing
     End Function
 
     Public Function RemoveSiteList(ByVal SiteName As String)
