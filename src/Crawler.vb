@@ -620,7 +620,6 @@ Public Class Crawler
                                             Dim Site As String
 
                                             For Each Site In Me.Session.SiteList
-7:
                                                 Dim tUri As Uri = New Uri(u)
                                                 Dim PUri As Uri = New Uri(Site)
                                                 If InStr(LCase(tUri.Host), PUri.Host, CompareMethod.Text) > 0 Then

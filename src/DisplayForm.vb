@@ -507,7 +507,7 @@ Public Class DisplayForm
         SearchResults.Items.Clear()
         Button2.Text = DBlist.SelectedItem
         p_SessionList.Visible = False
-        'we need to find options for the selected list item - find the datasource and attach the appriate options. Create ds for this - Complete!
+        'we need to find options for the selected list item - find the datasource and attach the appriate options. Create ds for this.
         SearchSession = New CrawlerSession
         SearchSession = Sess_Mgr.GetSession(DBlist.SelectedItem)
 
