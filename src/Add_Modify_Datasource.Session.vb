@@ -582,9 +582,9 @@ Partial Public Class Add_Modify_Datasource
 
         Dim bResult As Boolean = ValidateStep(pagenumber)
         If bResult Then
-            ' Page 6 is the Finished page. After the session is saved the form closes, and
-            ' pagenumber stays at 6, so the increment below is skipped.
-            If pagenumber = 6 Then
+            ' After the session is saved the form closes, and pagenumber stays at Finished, so
+            ' the increment below is skipped.
+            If pagenumber = InfoPages.Finished Then
                 CreateSession()
                 ' The session list only needs refreshing in edit mode.
                 If LoadThisSession <> "" Then
@@ -592,7 +592,7 @@ Partial Public Class Add_Modify_Datasource
                 End If
                 Me.Close()
             End If
-            If pagenumber < 6 Then
+            If pagenumber < InfoPages.Finished Then
                 pagenumber += 1
                 DisplayInfoPage(pagenumber)
             End If

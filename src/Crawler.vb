@@ -129,10 +129,10 @@ Public Class Crawler
         Try
             ' create a request object
             Req = System.Net.WebRequest.Create(m_url)
-            ' A setting of exactly 30000 means no timeout, because -1 is Timeout.Infinite. Any
-            ' other value is used as milliseconds.
+            ' A setting of exactly 30000 means no timeout. Any other value is used as
+            ' milliseconds.
             If COptions.InternetResourceTimeout = 30000 Then
-                Req.Timeout = -1
+                Req.Timeout = Threading.Timeout.Infinite
             Else
                 Req.Timeout = COptions.InternetResourceTimeout
             End If
@@ -230,7 +230,7 @@ Public Class Crawler
                     ' CONTENT="A,B" gives A,B. This needs no spaces around '='. If no closing
                     ' quote comes before '>', Pos2 is 0, Mid gets a negative length and throws,
                     ' and the error is logged.
-                    Pos2 = InStr(g1 + 9, sBuf, Chr(34), CompareMethod.Text)
+                    Pos2 = InStr(g1 + 9, sBuf, ControlChars.Quote, CompareMethod.Text)
                     GetKeywords = Mid(sBuf, g1 + 9, Pos2 - (g1 + 9))
                 Else
                     GetKeywords = "N/A"
@@ -289,7 +289,7 @@ Public Class Crawler
 
                         u = Regex.Replace(u, "'", "")
 
-                        u = Regex.Replace(u, Chr(34), "")
+                        u = Regex.Replace(u, ControlChars.Quote, "")
                         ' Drops the attribute name and '='. Example: href="a.html" becomes
                         ' href=a.html after quote removal, then a.html. This assumes '=' directly
                         ' follows the name.
@@ -589,7 +589,7 @@ Public Class Crawler
                         If singleMatch(numAtt).Groups(0).Success Then
                             u = singleMatch(numAtt).Groups(0).Captures(0).ToString()
                             u = Regex.Replace(u, "'", "")
-                            u = Regex.Replace(u, Chr(34), "")
+                            u = Regex.Replace(u, ControlChars.Quote, "")
                             u = u.Substring(attributes(numAtt).Length + 1)
 
                             Try
@@ -713,7 +713,7 @@ Public Class Crawler
                         Dim u As String = hrefFromTag.Groups(0).Captures(0).ToString()
 
                         u = Regex.Replace(u, "'", "")
-                        u = Regex.Replace(u, Chr(34), "")
+                        u = Regex.Replace(u, ControlChars.Quote, "")
                         u = u.Substring(attribute.Length + 1)
 
                         Try

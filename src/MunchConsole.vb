@@ -21,7 +21,7 @@ Public Class MunchConsole
         End If
 
         Try
-            ConsoleText.Text += LineToWrite + Chr(13) + Chr(10)
+            ConsoleText.Text += LineToWrite + vbCrLf
             ' Selecting to the end puts the caret on the newest line so ScrollToCaret shows it.
             ConsoleText.SelectionStart = Len(ConsoleText.Text) - 1
             ConsoleText.SelectionLength = Len(ConsoleText.Text)
@@ -40,7 +40,7 @@ Public Class MunchConsole
 
     Private Sub CommandLine_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CommandLine.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Keeps the text box from also handling Enter.
             e.Handled = True
 
