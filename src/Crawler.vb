@@ -43,7 +43,7 @@ Public Class Crawler
     Private Const INTERNET_OPEN_TYPE_DIRECT As Integer = 1   'direct to net
     Private Const INTERNET_OPEN_TYPE_PROXY As Integer = 3
 
-    Private scUserAgent As String = "Mozilla 4.0" & My.Computer.Info.OSFullName.ToString
+    Private scUserAgent As String = "Mozilla 4.0" & My.Computer.Info.OSFullName
 
     Private Const INTERNET_FLAG_RELOAD As Integer = &H80000000
     Private Declare Function InternetOpen Lib "wininet.dll" Alias _
@@ -563,7 +563,7 @@ Public Class Crawler
 
             For numAtt = 0 To attributes.Length - 1
                 ReDim Preserve patternMatchesTheHrefAttributeSubstringOnly(numAtt)
-                patternMatchesTheHrefAttributeSubstringOnly(numAtt) = String.Format("{0} *= *(""[^""]*""|'[^']*'|[^ >]*)", attributes(numAtt).ToString)
+                patternMatchesTheHrefAttributeSubstringOnly(numAtt) = String.Format("{0} *= *(""[^""]*""|'[^']*'|[^ >]*)", attributes(numAtt))
             Next
 
             Dim singleMatch() As Match

@@ -100,7 +100,7 @@ Public Class CrawlerOptions
             ' leaves DefaultBrowser unchanged.
             If Not DefaultBrowser = "" Then
                 xE1 = x.CreateElement("DefBrowser")
-                xE1.InnerText = CStr(DefaultBrowser)
+                xE1.InnerText = DefaultBrowser
                 xE.AppendChild(xE1)
             End If
             x.Save(Application.StartupPath & "\Data\options.xml")

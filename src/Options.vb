@@ -29,9 +29,9 @@ Public Class Options
         ' Values are milliseconds; / gives a Double, so 1500 reads as 1.5 seconds. The maximum,
         ' 30000, is shown as no timeout.
         Select Case InetDLTimeOut.Value
-            Case CType(1000, Integer)
+            Case 1000
                 InetDLTimeoutLabel.Text = "Downloads will timeout after " & InetDLTimeOut.Value / 1000 & " second."
-            Case CType(30000, Integer)
+            Case 30000
                 InetDLTimeoutLabel.Text = "Downloads will not timeout."
             Case Else
                 InetDLTimeoutLabel.Text = "Downloads will timeout after " & InetDLTimeOut.Value / 1000 & " seconds."
