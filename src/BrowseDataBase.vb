@@ -11,7 +11,7 @@ Public Class BrowseDataBase
 
 
   Public Function PopSessionList()
-    Dim items As New Collection, item As String
+    Dim items As Collection, item As String
     Dim SM As New SessionManager
     items = SM.GetSessionList
 

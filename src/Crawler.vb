@@ -76,11 +76,8 @@ Public Class Crawler
         Dim bMore As Boolean, bRet As Boolean
         Dim hOpen As Long, hFile As Long
 
-        Dim aUri As Uri
-
         sBuffer = Space$(2048)
-        aUri = New Uri(sUrl)
-        Pageuri = aUri
+        Pageuri = New Uri(sUrl)
 
         Dim sPage As String
 
@@ -139,13 +136,9 @@ Public Class Crawler
 
             Resp = Req.GetResponse()
 
-            Dim aUri As Uri
-            aUri = New Uri(m_url)
             ' ResponseUri is the address after redirects. Relative links found on the page then
             ' resolve against the page actually served.
-            aUri = Resp.ResponseUri
-
-            Pageuri = aUri
+            Pageuri = Resp.ResponseUri
 
 
             resStream = Resp.GetResponseStream()
@@ -311,10 +304,7 @@ Public Class Crawler
                                         If InStr(LCase(u), "#", CompareMethod.Text) = 0 Then
 
                                             If InStr(LCase(u), "javascript", CompareMethod.Text) = 0 Then
-                                                Dim vExURL As Short = CheckEXT(u)
-
-                                                Dim DontGoOn As Short = vExURL
-                                                If DontGoOn = C_URL_Valid_Type.OK Then
+                                                If CheckEXT(u) = C_URL_Valid_Type.OK Then
                                                     'it's okay, add site to list
                                                     If u.EndsWith("/") Then
                                                         ' The trailing slash is trimmed before the ban test.
@@ -425,10 +415,7 @@ Public Class Crawler
                                                             u = Left(u, Len(u) - 1)
                                                         End If
 
-                                                        Dim vExURL As Short = CheckEXT(u)
-
-                                                        Dim DontGoOn As Short = vExURL
-                                                        If DontGoOn = C_URL_Valid_Type.OK Then
+                                                        If CheckEXT(u) = C_URL_Valid_Type.OK Then
                                                             'it's okay, add site to list
                                                             Dim bFlag As Boolean = False
                                                             Dim bCode As String
@@ -1032,10 +1019,8 @@ Public Class Crawler
             Dim idxTicksEnd As Long = Now.Ticks
             Dim indData As DataService.DSIndexInfo
             indData = New DataService.DSIndexInfo
-            indData = New DataService.DSIndexInfo
 
             Dim fullindData As DataService.DSIndexInfo
-            fullindData = New DataService.DSIndexInfo
             fullindData = New DataService.DSIndexInfo
             Me.Status = "Sleeping"
             Dim startidx As System.DateTime = Now
@@ -1055,8 +1040,7 @@ Public Class Crawler
 
             ' An address whose extension is not OK is never downloaded. Content stays empty and
             ' the address is counted as a miss below.
-            Dim vExURL As Int64 = CheckEXT(sUrl)
-            If vExURL = C_URL_Valid_Type.OK Then
+            If CheckEXT(sUrl) = C_URL_Valid_Type.OK Then
 
 
                 'get page text

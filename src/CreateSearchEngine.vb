@@ -66,7 +66,7 @@ Public Class CreateSearchEngine
     End Sub
 
     Private Sub CreateSearchEngine_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim as_CollSessions As New Collection
+        Dim as_CollSessions As Collection
         as_CollSessions = Sess_Mgr.GetSessionList
         Dim sSessName As String
         ' Each item is converted to String, so non-string entries in the collection would throw.

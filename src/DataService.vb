@@ -646,7 +646,6 @@ tag1:
     Public Function GlobalRecordCount() As Long
         Dim tdom As XmlDocument = New XmlDocument
         Dim t2 As XmlElement
-        Dim z1 As String
         Dim rs3 As SqlDataReader
         Dim QStr As String
 
@@ -665,8 +664,7 @@ tag1:
         ' skipped and the sum so far is kept.
         coll = Sess_Mgr.GetSessionList
         For Each v In coll
-            z1 = v
-            temps = Sess_Mgr.GetSession(z1)
+            temps = Sess_Mgr.GetSession(v)
             Select Case temps.DataService.DataServiceProvider
                 Case Database_Settings.enum_DataBaseType.MSSQL
                     ' The session's own settings open this instance's connection for the count.

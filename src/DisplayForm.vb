@@ -32,7 +32,7 @@ Public Class DisplayForm
     ''' stays empty.
     ''' </summary>
     Private Function PopSessionList()
-        Dim TempList As New Collection
+        Dim TempList As Collection
         Dim TempListitem As String
         Dim SessionMgr As New SessionManager
         TempList = SessionMgr.GetSessionList
@@ -508,7 +508,6 @@ Public Class DisplayForm
         Button2.Text = DBlist.SelectedItem
         p_SessionList.Visible = False
         'we need to find options for the selected list item - find the datasource and attach the appriate options. Create ds for this.
-        SearchSession = New CrawlerSession
         SearchSession = Sess_Mgr.GetSession(DBlist.SelectedItem)
 
         ds1.DatabaseSettings = SearchSession.DataService

@@ -3,7 +3,6 @@ Imports System.Xml
 Public Class ErrorLOG
     Public Function ResetErrorLog() As Long
         Dim x As New XmlDocument
-        x = New XmlDocument
         Try
             ' Overwrites the log with an empty Errors root; a failure here is ignored.
             x.LoadXml("<Errors></Errors>")

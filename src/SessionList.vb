@@ -11,7 +11,7 @@ Public Class SessionList
     ''' The list is cleared first, so calling this again after a removal shows no duplicates.
     ''' </summary>
     Function PopSessionList()
-        Dim SessionList As New Collection
+        Dim SessionList As Collection
         Dim Session As String
         Dim SessionManage As New SessionManager
         SessionList = SessionManage.GetSessionList()

@@ -13,7 +13,6 @@ Module Tools
 
     Function CipherIP(ByVal ipstr As String, ByRef RetIPStr As String()) As Boolean
         Dim subfirst As Short, subsecond As Short
-        Dim tmpVal As String
 
         ' Always four slots, so callers can index 0 to 3 even when fewer parts were found.
         ReDim RetIPStr(3)
@@ -21,14 +20,12 @@ Module Tools
         Try
             subfirst = InStr(1, ipstr, ".")
             If subfirst <> 0 Then
-                tmpVal = Mid(ipstr, 1, subfirst - 1)
-                RetIPStr(0) = tmpVal
+                RetIPStr(0) = Mid(ipstr, 1, subfirst - 1)
             End If
             If subfirst <> 0 Then
                 subsecond = InStr(subfirst + 1, ipstr, ".")
                 If subfirst <> 0 And subsecond <> 0 Then
-                    tmpVal = Mid(ipstr, subfirst + 1, (subsecond - 1) - subfirst)
-                    RetIPStr(1) = tmpVal
+                    RetIPStr(1) = Mid(ipstr, subfirst + 1, (subsecond - 1) - subfirst)
                 End If
             End If
             ' The second dot becomes the start of the next search. If no first dot was found,
@@ -37,14 +34,12 @@ Module Tools
             If subfirst <> 0 Then
                 subsecond = InStr(subfirst + 1, ipstr, ".")
                 If subsecond <> 0 Then
-                    tmpVal = Mid(ipstr, subfirst + 1, (subsecond - 1) - subfirst)
-                    RetIPStr(2) = tmpVal
+                    RetIPStr(2) = Mid(ipstr, subfirst + 1, (subsecond - 1) - subfirst)
                 End If
             End If
             If subsecond <> 0 Then
                 ' Everything after the third dot, up to the end of the string, is the last part.
-                tmpVal = Mid(ipstr, subsecond + 1, Len(ipstr) - subsecond)
-                RetIPStr(3) = tmpVal
+                RetIPStr(3) = Mid(ipstr, subsecond + 1, Len(ipstr) - subsecond)
             End If
         Catch
             ' InStr returns a value that is stored in a Short, so strings longer than 32767
@@ -101,7 +96,6 @@ Module Tools
 
     Function IPToHostName(ByVal IPAddress As String) As String
         Dim myIP As System.Net.IPHostEntry
-        Dim strCHName As String
 
         Try
             myIP = System.Net.Dns.GetHostEntry(IPAddress)
@@ -109,8 +103,7 @@ Module Tools
             Console.WriteLine("Host Names:")
             For Each hostChar As Char In myIP.HostName
 
-                strCHName = hostChar
-                Console.WriteLine(strCHName)
+                Console.WriteLine(hostChar)
 
             Next
             Console.WriteLine("Aliases:")
@@ -380,22 +373,19 @@ Module Tools
         Dim strTitle As String
         Dim lTitleStart As Long
         Dim lTitleEnd As Long
-        Dim wPText As String
-
-        wPText = wPageText
 
         Try
             ' UCase keeps the string length, so positions found here are valid in the original
             ' text.
-            lTitleStart = InStr(1, UCase(wPText), "<TITLE>")
-            lTitleEnd = InStr(1, UCase(wPText), "</TITLE>")
+            lTitleStart = InStr(1, UCase(wPageText), "<TITLE>")
+            lTitleEnd = InStr(1, UCase(wPageText), "</TITLE>")
 
             If lTitleStart <> 0 And lTitleEnd <> 0 Then
                 ' 7 is the length of "<TITLE>". For "<title>Home</title>", start is 1 and end is
                 ' 12, so this takes 12 - 1 - 7 = 4 characters from position 8, which is "Home". If
                 ' </TITLE> comes before <TITLE>, the length is negative, Mid throws, and the Catch
                 ' returns "N/A".
-                strTitle = Mid$(wPText, lTitleStart + 7, lTitleEnd - lTitleStart - 7)
+                strTitle = Mid$(wPageText, lTitleStart + 7, lTitleEnd - lTitleStart - 7)
             End If
 
 
