@@ -1130,7 +1130,7 @@ Public Class Crawler
             dTable.Select("", "URL ASC")
 
 
-            Dim Urir As Uri
+            Dim LinkUri As Uri
 
             Dim lastHost As String
             Dim dRaw As Data.DataRow
@@ -1141,20 +1141,20 @@ Public Class Crawler
             For Each dRaw In dTable.Rows
                 If dRaw("URL") <> "" Then
                     Try
-                        Urir = New Uri(dRaw("URL"))
+                        LinkUri = New Uri(dRaw("URL"))
                     Catch ex As Exception
                         Continue For
                     End Try
                 End If
 
                 If lastHost = "" Then
-                    lastHost = Urir.Host
+                    lastHost = LinkUri.Host
                 End If
 
                 vLinks.Add(dRaw("URL"), Nothing, Nothing)
 
 
-                If lastHost = Urir.Host Then
+                If lastHost = LinkUri.Host Then
                 Else
                     'export the site list to the queue data
                     Dim p As Long = 0
@@ -1189,7 +1189,7 @@ Public Class Crawler
                     vLinks = Nothing
                     vLinks = New Microsoft.VisualBasic.Collection
                 End If
-                lastHost = Urir.Host
+                lastHost = LinkUri.Host
             Next
             ' The last host group of the page is sent here, as the walk above sends a group only
             ' when the host changes.
@@ -1422,9 +1422,9 @@ Public Class Crawler
                             RaiseEvent StatusTextChanged()
 
                             GetPageEmailAddresses(pageUri, indData.Content, "a", "href", aEmails)
-                            Dim badr As String
-                            For Each badr In aEmails
-                                indData.EmailAddress = badr
+                            Dim EmailString As String
+                            For Each EmailString In aEmails
+                                indData.EmailAddress = EmailString
                                 DS.AddEmail(indData)
                             Next
 

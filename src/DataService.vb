@@ -70,8 +70,8 @@ Public Class DataService
     Private DbConnection As New SqlConnection
     Private DbCommand As New SqlCommand
     Private DocumentIndex As Long
-    Private SearchDocument1 As New XmlDocument
-    Private SearchElements1 As XmlElement
+    Private SearchDocument As New XmlDocument
+    Private SearchElements As XmlElement
 
     Public ResultsCount As Short
     ''' <summary>
@@ -204,9 +204,9 @@ Public Class DataService
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H1 As ColumnHeader
         Dim h2 As ColumnHeader
-        Dim Gotten2 As Boolean
+        Dim Gotten As Boolean
         Dim res As Long
-        Dim rs3 As SqlDataReader
+        Dim Reader As SqlDataReader
 
         Try
             Lv1.Columns.Clear()
@@ -250,21 +250,21 @@ Public Class DataService
                     ' The reader below is opened on the same DbCommand, so the command's
                     ' parameters must stay set until it is closed.
                     DbCommand.ExecuteNonQuery()
-                    rs3 = DbCommand.ExecuteReader()
-                    If Not rs3.HasRows Then
+                    Reader = DbCommand.ExecuteReader()
+                    If Not Reader.HasRows Then
                         Item1 = New ListViewItem
                         Item1.Text = "No Matches Found"
                         Lv1.Items.Add(Item1)
                     End If
-                    While rs3.Read
+                    While Reader.Read
                         Item1 = New ListViewItem
                         ' Every row lists Title and URL; only the full table has the Content that the
                         ' preview column shows.
                         Item2 = New ListViewItem.ListViewSubItem
-                        Item2.Text = rs3.Item("URL").ToString
+                        Item2.Text = Reader.Item("URL").ToString
                         Item1.SubItems.Add(Item2)
-                        Item1.Text = HttpUtility.HtmlDecode(rs3.Item("Title").ToString)
-                        Item1.ToolTipText = rs3.Item("URL").ToString
+                        Item1.Text = HttpUtility.HtmlDecode(Reader.Item("Title").ToString)
+                        Item1.ToolTipText = Reader.Item("URL").ToString
                         Select Case DatabaseSettings.DataCollectionMode
                             Case Database_Settings.enum_DataCollectionMode.Full_Text_Only, Database_Settings.enum_DataCollectionMode.Full_Text_Images, Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses
                                 Item2 = New ListViewItem.ListViewSubItem
@@ -272,7 +272,7 @@ Public Class DataService
                                 ' the start when only the title or keywords matched. For example, a
                                 ' match at character 40 of a 1,000-character content gives
                                 ' characters 40 to 294.
-                                Item2.Text = Mid(rs3.Item("Content").ToString, Math.Max(InStr(LCase(rs3.Item("Content").ToString), LCase(Find)), 1), 255)
+                                Item2.Text = Mid(Reader.Item("Content").ToString, Math.Max(InStr(LCase(Reader.Item("Content").ToString), LCase(Find)), 1), 255)
                                 Item1.SubItems.Add(Item2)
                                 Item1.ToolTipText = Item2.Text
                         End Select
@@ -281,7 +281,7 @@ Public Class DataService
                         System.Windows.Forms.Application.DoEvents()
                     End While
                     ' The reader must be closed before DbCommand runs anything else.
-                    rs3.Close()
+                    Reader.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
                     Dim p1 As XmlNodeList
@@ -297,13 +297,13 @@ Public Class DataService
                         If DirEntry <> "" Then
                             ' The shared document is reloaded for each file, replacing the
                             ' previous file's nodes.
-                            SearchDocument1.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
-                            SearchElements1 = SearchDocument1.DocumentElement
-                            p1 = SearchElements1.SelectNodes(indexPath)
+                            SearchDocument.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
+                            SearchElements = SearchDocument.DocumentElement
+                            p1 = SearchElements.SelectNodes(indexPath)
                             If IsNothing(p1) Then
                                 ' Jumps to the step that fetches the next file, so the loop keeps
                                 ' going.
-                                GoTo tag1
+                                GoTo NextFile
 
                             Else
 
@@ -315,38 +315,38 @@ Public Class DataService
                                     ' node only, and the remaining nodes and files are still
                                     ' searched.
                                     Try
-                                        Gotten2 = False
+                                        Gotten = False
                                         Select Case DatabaseSettings.DataCollectionMode
                                             Case Database_Settings.enum_DataCollectionMode.Full_Text_Only, Database_Settings.enum_DataCollectionMode.Full_Text_Images, Database_Settings.enum_DataCollectionMode.Full_Text_Images_Email_Addresses
                                                 ' An empty Find makes InStr return 1, so every page
                                                 ' matches. In the SQL branch an empty Find becomes
                                                 ' LIKE '%%', which matches every non-null value.
                                                 If InStr(LCase(p1.Item(x1).Attributes("Title").InnerText), LCase(Find)) Then
-                                                    Gotten2 = True
+                                                    Gotten = True
                                                 End If
                                                 If InStr(LCase(p1.Item(x1).Attributes("Keywords").InnerText), LCase(Find)) Then
-                                                    Gotten2 = True
+                                                    Gotten = True
                                                 End If
                                                 ' Title, Keywords and URL are attributes of each
                                                 ' page node, while Content is a child element, read
                                                 ' through the node's named-element indexer.
                                                 If InStr(LCase(p1.Item(x1)("Content").InnerText), LCase(Find)) Then
-                                                    Gotten2 = True
+                                                    Gotten = True
                                                 End If
                                             Case Database_Settings.enum_DataCollectionMode.Light_Text_Only, Database_Settings.enum_DataCollectionMode.Light_Text_Images, Database_Settings.enum_DataCollectionMode.Light_Text_Images_Email_Addresses
                                                 If InStr(LCase(p1.Item(x1).Attributes("Title").InnerText), LCase(Find)) Then
-                                                    Gotten2 = True
+                                                    Gotten = True
                                                 End If
                                                 ' With Option Compare Text in effect, InStr compares
                                                 ' without regard to case, so this matches even
                                                 ' though only the attribute text is lowered.
                                                 If InStr(LCase(p1.Item(x1).Attributes("Keywords").InnerText), Find) Then
-                                                    Gotten2 = True
+                                                    Gotten = True
                                                 End If
 
 
                                         End Select
-                                        If Gotten2 Then
+                                        If Gotten Then
                                             Item1 = New ListViewItem
 
                                             Select Case DatabaseSettings.DataCollectionMode
@@ -380,13 +380,13 @@ Public Class DataService
                                 Next
                             End If
                         End If
-tag1:
+NextFile:
                         ' Dir with no arguments returns the next file for the pattern given before
                         ' the loop and "" when none are left. Any other patterned Dir call in
                         ' between, including one from a handler run by DoEvents, would restart
                         ' that enumeration.
                         DirEntry = Dir()
-                        SearchElements1 = Nothing
+                        SearchElements = Nothing
                     Loop
             End Select
             ' Reached with an empty list only when no XML file or node matched, because the SQL
@@ -399,7 +399,7 @@ tag1:
 
         Catch ex As Exception
             ' An open reader would block every later command on the shared connection.
-            If Not IsNothing(rs3) Then rs3.Close()
+            If Not IsNothing(Reader) Then Reader.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
@@ -419,8 +419,8 @@ tag1:
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
-        Dim res2 As Long
-        Dim rs3 As SqlDataReader
+        Dim res As Long
+        Dim Reader As SqlDataReader
         Try
             Lv1.Columns.Clear()
             Select Case DatabaseSettings.DataCollectionMode
@@ -441,26 +441,26 @@ tag1:
                     DbCommand.Parameters.Clear()
                     DbCommand.Parameters.AddWithValue("@Find", If(Find, ""))
                     DbCommand.ExecuteNonQuery()
-                    rs3 = DbCommand.ExecuteReader()
-                    If Not rs3.HasRows Then
+                    Reader = DbCommand.ExecuteReader()
+                    If Not Reader.HasRows Then
                         Item1 = New ListViewItem
                         Item1.Text = "No Matches Found"
                         Lv1.Items.Add(Item1)
                     End If
 
-                    While rs3.Read
+                    While Reader.Read
                         Item1 = New ListViewItem
                         Item2 = New ListViewItem.ListViewSubItem
-                        Item2.Text = rs3.Item("IMAGEURL").ToString
-                        Item1.Text = HttpUtility.HtmlDecode(rs3.Item("Title").ToString)
-                        Item1.ToolTipText = rs3.Item("IMAGEURL").ToString
+                        Item2.Text = Reader.Item("IMAGEURL").ToString
+                        Item1.Text = HttpUtility.HtmlDecode(Reader.Item("Title").ToString)
+                        Item1.ToolTipText = Reader.Item("IMAGEURL").ToString
                         Item1.SubItems.Add(Item2)
-                        res2 = res2 + 1
+                        res = res + 1
                         Lv1.Items.Add(Item1)
                         System.Windows.Forms.Application.DoEvents()
 
                     End While
-                    rs3.Close()
+                    Reader.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
                     Dim p1 As XmlNodeList
@@ -473,11 +473,11 @@ tag1:
                     Do While DirEntry <> ""
                         Application.DoEvents()
                         If DirEntry <> "" Then
-                            SearchDocument1.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
-                            SearchElements1 = SearchDocument1.DocumentElement
-                            p1 = SearchElements1.SelectNodes(indexPath)
+                            SearchDocument.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
+                            SearchElements = SearchDocument.DocumentElement
+                            p1 = SearchElements.SelectNodes(indexPath)
                             If IsNothing(p1) Then
-                                GoTo tag1
+                                GoTo NextFile
 
                             Else
 
@@ -499,7 +499,7 @@ tag1:
                                             Item1.ToolTipText = p1.Item(x1).Attributes("URL").InnerText
                                             Item1.Text = HttpUtility.HtmlDecode(p1.Item(x1).Attributes("Title").InnerText)
                                             Item1.SubItems.Add(Item2)
-                                            res2 = res2 + 1
+                                            res = res + 1
                                             Lv1.Items.Add(Item1)
                                         End If
                                     Catch
@@ -510,9 +510,9 @@ tag1:
                                 Next
                             End If
                         End If
-tag1:
+NextFile:
                         DirEntry = Dir()
-                        SearchElements1 = Nothing
+                        SearchElements = Nothing
                     Loop
             End Select
             If Lv1.Items.Count = 0 Then
@@ -524,13 +524,13 @@ tag1:
 
         Catch ex As Exception
             ' An open reader would block every later command on the shared connection.
-            If Not IsNothing(rs3) Then rs3.Close()
+            If Not IsNothing(Reader) Then Reader.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
             Lv1.Items.Add(Item1)
         End Try
-        Return res2
+        Return res
     End Function
 
     ''' <summary>
@@ -543,8 +543,8 @@ tag1:
         Dim Item2 As ListViewItem.ListViewSubItem
         Dim H As System.Windows.Forms.ColumnHeader
         Dim Gotten As Boolean
-        Dim res2 As Long
-        Dim rs3 As SqlDataReader
+        Dim res As Long
+        Dim Reader As SqlDataReader
         Try
             Lv1.Columns.Clear()
             H = New ColumnHeader
@@ -558,24 +558,24 @@ tag1:
                     DbCommand.Parameters.Clear()
                     DbCommand.Parameters.AddWithValue("@Find", If(Find, ""))
                     DbCommand.ExecuteNonQuery()
-                    rs3 = DbCommand.ExecuteReader()
+                    Reader = DbCommand.ExecuteReader()
 
-                    If Not rs3.HasRows Then
+                    If Not Reader.HasRows Then
                         Item1 = New ListViewItem
                         Item1.Text = "No Matches Found"
                         Lv1.Items.Add(Item1)
                     End If
 
-                    While rs3.Read
+                    While Reader.Read
                         Item1 = New ListViewItem
                         Item2 = New ListViewItem.ListViewSubItem
-                        Item1.Text = rs3.Item("EMAILADDRESS").ToString
+                        Item1.Text = Reader.Item("EMAILADDRESS").ToString
 
-                        res2 = res2 + 1
+                        res = res + 1
                         Lv1.Items.Add(Item1)
                         System.Windows.Forms.Application.DoEvents()
                     End While
-                    rs3.Close()
+                    Reader.Close()
                 Case Database_Settings.enum_DataBaseType.XML
                     Dim DirEntry As String
                     Dim p1 As XmlNodeList
@@ -587,11 +587,11 @@ tag1:
                     Do While DirEntry <> ""
                         Application.DoEvents()
                         If DirEntry <> "" Then
-                            SearchDocument1.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
-                            SearchElements1 = SearchDocument1.DocumentElement
-                            p1 = SearchElements1.SelectNodes(indexPath)
+                            SearchDocument.Load((DatabaseSettings.StorageFolder & "\" & DirEntry))
+                            SearchElements = SearchDocument.DocumentElement
+                            p1 = SearchElements.SelectNodes(indexPath)
                             If IsNothing(p1) Then
-                                GoTo tag1
+                                GoTo NextFile
 
                             Else
 
@@ -609,7 +609,7 @@ tag1:
 
                                             Item1.ToolTipText = p1.Item(x1).InnerText
                                             Item1.Text = p1.Item(x1).InnerText
-                                            res2 = res2 + 1
+                                            res = res + 1
                                             Lv1.Items.Add(Item1)
 
                                         End If
@@ -621,9 +621,9 @@ tag1:
                                 Next
                             End If
                         End If
-tag1:
+NextFile:
                         DirEntry = Dir()
-                        SearchElements1 = Nothing
+                        SearchElements = Nothing
                     Loop
             End Select
             If Lv1.Items.Count = 0 Then
@@ -634,19 +634,19 @@ tag1:
 
         Catch ex As Exception
             ' An open reader would block every later command on the shared connection.
-            If Not IsNothing(rs3) Then rs3.Close()
+            If Not IsNothing(Reader) Then Reader.Close()
             ELog.AddError(ex, "None Provided")
             Item1 = New ListViewItem
             Item1.Text = "Error: No Matches Found"
             Lv1.Items.Add(Item1)
         End Try
-        Return res2
+        Return res
     End Function
 
     Public Function GlobalRecordCount() As Long
         Dim tdom As XmlDocument = New XmlDocument
         Dim t2 As XmlElement
-        Dim rs3 As SqlDataReader
+        Dim Reader As SqlDataReader
         Dim QStr As String
 
         Dim DirEntry As String
@@ -672,11 +672,11 @@ tag1:
                     InitSQL()
                     QStr = "SELECT COUNT(ID) AS RECCOUNT FROM [" & DatabaseSettings.BaseTableName & "_WEB PAGES];"
                     DbCommand.CommandText = QStr
-                    rs3 = DbCommand.ExecuteReader()
-                    If rs3.Read Then
-                        GlobalRecordCount = GlobalRecordCount + rs3.Item("RECCOUNT")
+                    Reader = DbCommand.ExecuteReader()
+                    If Reader.Read Then
+                        GlobalRecordCount = GlobalRecordCount + Reader.Item("RECCOUNT")
                     End If
-                    rs3.Close()
+                    Reader.Close()
                     CloseSQL()
 
                 Case Database_Settings.enum_DataBaseType.XML

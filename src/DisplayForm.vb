@@ -9,7 +9,7 @@ Public Class DisplayForm
     Dim SelectedSession As String
     Dim SelectedWorkerNum As Integer
 
-    Dim Beavis As Background = New Background
+    Dim BackgroundForm As Background = New Background
     Dim ds1 As DataService
     Dim ShowAppSaver As Integer
 

@@ -62,14 +62,14 @@ Public Class ErrorLOG
 
     End Function
     Public Function ListErrors(ByRef LV1 As ListView)
-        Dim xMind As XmlDocument
+        Dim Xml As XmlDocument
         Dim xE As XmlElement
         Dim xN As XmlNodeList
         Dim xET As XmlElement
         Dim Ch As ColumnHeader
-        xMind = New XmlDocument
-        xMind.Load(Application.StartupPath & "\Data\ErrorLog.XML")
-        xE = xMind.DocumentElement
+        Xml = New XmlDocument
+        Xml.Load(Application.StartupPath & "\Data\ErrorLog.XML")
+        xE = Xml.DocumentElement
         Dim LVI As ListViewItem
         Dim SLVI As ListViewItem.ListViewSubItem
         ' Only ERROR elements under an Errors root are listed; each must have Message, Source and

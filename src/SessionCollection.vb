@@ -61,10 +61,10 @@ Public Class SessionCollection
 		frmBusy.Show()
 		frmBusy.Caption.Text = "Shutting Down " & SessionName
 		Dim DTtimeStarted As Date
-		Dim strTimeLimit As TimeSpan
+		Dim Elapsed As TimeSpan
 		Dim intCounter As Short
 		Dim IIntCounter As Short
-		Dim ereroFromThread As Exception
+		Dim ErrorFromThread As Exception
 
 		Try
 			For intCounter = 0 To CrawlerCount
@@ -82,8 +82,8 @@ Public Class SessionCollection
 							' Polls until the crawler reports stopped or 45 seconds pass. DoEvents
 							' keeps the busy window responsive meanwhile.
 							Do While OpenSessions(intCounter).WebCrawlers(IIntCounter).WebCrawler.IsStopped = False
-								strTimeLimit = Now.Subtract(DTtimeStarted)
-								If strTimeLimit.TotalSeconds >= 45 Then
+								Elapsed = Now.Subtract(DTtimeStarted)
+								If Elapsed.TotalSeconds >= 45 Then
 									Exit Do
 								End If
 								Application.DoEvents()
@@ -107,8 +107,8 @@ Public Class SessionCollection
 
 			Next
 
-		Catch ereroFromThread
-			ELog.AddError(ereroFromThread, "None Provided")
+		Catch ErrorFromThread
+			ELog.AddError(ErrorFromThread, "None Provided")
 		Finally
 			' The busy window always closes, even after an error.
 			frmBusy.Close()

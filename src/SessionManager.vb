@@ -354,8 +354,8 @@ Public Class SessionManager
 
             'add a queue item to the queueservice to ensure that a queue directory for the workers
             'exists for this newly added session
-            Dim o_syn As New QueueService
-            o_syn.WorkingDirectory = .Name
+            Dim SessionQueue As New QueueService
+            SessionQueue.WorkingDirectory = .Name
 
             'add all the sites in the session to the crawler node
             Dim i As Short
@@ -375,7 +375,7 @@ Public Class SessionManager
             Next i
             ' The queue gets SiteList as passed in, without the trailing slashes added to the
             ' stored Site elements.
-            o_syn.Add(.SiteList)
+            SessionQueue.Add(.SiteList)
 
             'append crawler node to session node
             sess.AppendChild(crawler)
