@@ -266,9 +266,9 @@ Partial Public Class Add_Modify_Datasource
                 WorkerCount.Value = c_Session.Workers
                 LastIP = c_Session.LastIPAddress
 
-                ' CipherIP splits the address into s_IP. When it fails, the four IP boxes keep
+                ' SplitIP splits the address into s_IP. When it fails, the four IP boxes keep
                 ' their current text.
-                Dim b_result As Boolean = CipherIP(c_Session.StartIP, s_IP)
+                Dim b_result As Boolean = SplitIP(c_Session.StartIP, s_IP)
                 If Not b_result Then
                 Else
                     sIP1.Text = s_IP(0)
@@ -276,7 +276,7 @@ Partial Public Class Add_Modify_Datasource
                     sIP3.Text = s_IP(2)
                     sIP4.Text = s_IP(3)
                 End If
-                b_result = CipherIP(c_Session.EndIP, s_IP)
+                b_result = SplitIP(c_Session.EndIP, s_IP)
                 If Not b_result Then
                 Else
                     eIP1.Text = s_IP(0)

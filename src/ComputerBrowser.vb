@@ -25,18 +25,18 @@ Public Class ComputerBrowser
                 ' any other class are skipped.
                 Select Case oEachDomain.SchemaClassName
                     Case "Domain"
-                        Dim NodeList As New TreeNode(oEachDomain.Name)
-                        TreeView1.Nodes.AddRange(New TreeNode() {NodeList})
+                        Dim DomainNode As New TreeNode(oEachDomain.Name)
+                        TreeView1.Nodes.AddRange(New TreeNode() {DomainNode})
                         '---------------------------------------------------------
                         Dim oEachComputer As DirectoryEntry
                         Dim aDC As New DirectoryEntry
                         aDC.Path = "WinNT://" & oEachDomain.Name
                         For Each oEachComputer In aDC.Children
-                            Dim NodeLists As New TreeNode(oEachComputer.Name)
+                            Dim ComputerNode As New TreeNode(oEachComputer.Name)
                             Select Case oEachComputer.SchemaClassName
 
                                 Case "Computer"
-                                    NodeList.Nodes.Add(NodeLists)
+                                    DomainNode.Nodes.Add(ComputerNode)
                             End Select
                             oEachComputer.Dispose()
                         Next

@@ -156,8 +156,8 @@ Leave:
         Dim pStartIP(3) As String
 
 
-        Tools.CipherIP(CurSession.StartIP, pStartIP)
-        Tools.CipherIP(CurSession.EndIP, EndIP)
+        Tools.SplitIP(CurSession.StartIP, pStartIP)
+        Tools.SplitIP(CurSession.EndIP, EndIP)
 
 
         ' The octets are kept per working directory under the keys WorkingDirectory & "1" to "4".

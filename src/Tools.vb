@@ -11,7 +11,7 @@ Module Tools
         Video
     End Enum
 
-    Function CipherIP(ByVal ipstr As String, ByRef RetIPStr As String()) As Boolean
+    Function SplitIP(ByVal ipstr As String, ByRef RetIPStr As String()) As Boolean
         Dim subfirst As Short, subsecond As Short
 
         ' Always four slots, so callers can index 0 to 3 even when fewer parts were found.
