@@ -578,7 +578,7 @@ Partial Public Class Add_Modify_Datasource
     ''' <summary>
     ''' Validation runs before moving forward, so an invalid page blocks both Next and Finish.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
+    Private Sub NextButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
 
         Dim bResult As Boolean = ValidateStep(pagenumber)
         If bResult Then
@@ -603,7 +603,7 @@ Partial Public Class Add_Modify_Datasource
     ''' <summary>
     ''' Going back skips validation, so a half-filled page can be left and returned to later.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrevButton.Click
+    Private Sub PrevButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrevButton.Click
         If pagenumber > 0 Then
             pagenumber -= 1
             DisplayInfoPage(pagenumber)

@@ -30,7 +30,7 @@ Public Class BrowseDataBase
     Me.DS1 = New DataService
   End Sub
 
-  Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DBlist.SelectedIndexChanged
+  Private Sub DBlist_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DBlist.SelectedIndexChanged
     ' Choosing a session starts a fresh DataService and clears the previous results.
     Me.DS1 = New DataService
     SearchResults.Items.Clear()
@@ -38,7 +38,7 @@ Public Class BrowseDataBase
     p_SessionList.Visible = False
   End Sub
 
-  Private Sub ListView1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchResults.DoubleClick
+  Private Sub SearchResults_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchResults.DoubleClick
     Dim SelectedRow As ListViewItem
     SelectedRow = SearchResults.SelectedItems(0)
     Dim BusyIcon As Busy
@@ -125,7 +125,7 @@ Public Class BrowseDataBase
 
   End Sub
 
-  Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchResults.SelectedIndexChanged
+  Private Sub SearchResults_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchResults.SelectedIndexChanged
 
   End Sub
 

@@ -21,8 +21,8 @@ Partial Class DisplayForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DisplayForm))
         Me.p_PageButtons = New System.Windows.Forms.Panel
         Me.Button8 = New System.Windows.Forms.Button
-        Me.PrevButton = New System.Windows.Forms.Button
-        Me.NextButton = New System.Windows.Forms.Button
+        Me.AddWorkerButton = New System.Windows.Forms.Button
+        Me.RemoveWorkerButton = New System.Windows.Forms.Button
         Me.ListView1 = New System.Windows.Forms.ListView
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
@@ -95,8 +95,8 @@ Partial Class DisplayForm
         '
         Me.p_PageButtons.BackColor = System.Drawing.Color.Gray
         Me.p_PageButtons.Controls.Add(Me.Button8)
-        Me.p_PageButtons.Controls.Add(Me.PrevButton)
-        Me.p_PageButtons.Controls.Add(Me.NextButton)
+        Me.p_PageButtons.Controls.Add(Me.AddWorkerButton)
+        Me.p_PageButtons.Controls.Add(Me.RemoveWorkerButton)
         Me.p_PageButtons.ForeColor = System.Drawing.Color.White
         Me.p_PageButtons.Location = New System.Drawing.Point(1, 238)
         Me.p_PageButtons.Name = "p_PageButtons"
@@ -116,31 +116,31 @@ Partial Class DisplayForm
         Me.Button8.Text = "Close Selected Session"
         Me.Button8.UseVisualStyleBackColor = False
         '
-        'PrevButton
+        'AddWorkerButton
         '
-        Me.PrevButton.BackColor = System.Drawing.Color.White
-        Me.PrevButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.PrevButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.PrevButton.ForeColor = System.Drawing.Color.Black
-        Me.PrevButton.Location = New System.Drawing.Point(304, 6)
-        Me.PrevButton.Name = "PrevButton"
-        Me.PrevButton.Size = New System.Drawing.Size(128, 27)
-        Me.PrevButton.TabIndex = 34
-        Me.PrevButton.Text = "Add Worker"
-        Me.PrevButton.UseVisualStyleBackColor = False
+        Me.AddWorkerButton.BackColor = System.Drawing.Color.White
+        Me.AddWorkerButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.AddWorkerButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AddWorkerButton.ForeColor = System.Drawing.Color.Black
+        Me.AddWorkerButton.Location = New System.Drawing.Point(304, 6)
+        Me.AddWorkerButton.Name = "AddWorkerButton"
+        Me.AddWorkerButton.Size = New System.Drawing.Size(128, 27)
+        Me.AddWorkerButton.TabIndex = 34
+        Me.AddWorkerButton.Text = "Add Worker"
+        Me.AddWorkerButton.UseVisualStyleBackColor = False
         '
-        'NextButton
+        'RemoveWorkerButton
         '
-        Me.NextButton.BackColor = System.Drawing.Color.White
-        Me.NextButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.NextButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.NextButton.ForeColor = System.Drawing.Color.Black
-        Me.NextButton.Location = New System.Drawing.Point(438, 5)
-        Me.NextButton.Name = "NextButton"
-        Me.NextButton.Size = New System.Drawing.Size(125, 27)
-        Me.NextButton.TabIndex = 33
-        Me.NextButton.Text = "Remove Worker"
-        Me.NextButton.UseVisualStyleBackColor = False
+        Me.RemoveWorkerButton.BackColor = System.Drawing.Color.White
+        Me.RemoveWorkerButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.RemoveWorkerButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RemoveWorkerButton.ForeColor = System.Drawing.Color.Black
+        Me.RemoveWorkerButton.Location = New System.Drawing.Point(438, 5)
+        Me.RemoveWorkerButton.Name = "RemoveWorkerButton"
+        Me.RemoveWorkerButton.Size = New System.Drawing.Size(125, 27)
+        Me.RemoveWorkerButton.TabIndex = 33
+        Me.RemoveWorkerButton.Text = "Remove Worker"
+        Me.RemoveWorkerButton.UseVisualStyleBackColor = False
         '
         'ListView1
         '
@@ -769,8 +769,8 @@ Partial Class DisplayForm
     Friend WithEvents SearchWhat As System.Windows.Forms.ComboBox
     Friend WithEvents SelectedWorker As System.Windows.Forms.NumericUpDown
     Friend WithEvents p_WorkersDetails As System.Windows.Forms.Panel
-    Friend WithEvents PrevButton As System.Windows.Forms.Button
-    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents AddWorkerButton As System.Windows.Forms.Button
+    Friend WithEvents RemoveWorkerButton As System.Windows.Forms.Button
     Friend WithEvents Button5 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button

@@ -661,14 +661,14 @@ Public Class DisplayForm
 
 #Region "p_Buttons"
 
-    Private Sub PrevButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrevButton.Click
+    Private Sub PrevButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddWorkerButton.Click
         If ListView1.SelectedItems.Count > 0 Then
             ' Each click starts one more worker for the selected session.
             OpenInstances.Start(ListView1.SelectedItems.Item(0).Text)
         End If
     End Sub
 
-    Private Sub NextButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
+    Private Sub NextButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveWorkerButton.Click
         Dim t As Integer
         If ListView1.SelectedItems.Count > 0 Then
             For t = 0 To OpenInstances.CrawlerCount

@@ -43,7 +43,7 @@ Public Class SessionList
         Form_Display.p_main.Visible = True
     End Sub
 
-    Private Sub Datasource_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SessionList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.PopSessionList()
     End Sub
 

@@ -48,10 +48,10 @@ Public Class WindowTests
         Assert.NotEqual(IntPtr.Zero, Form_Display.ListView1.Handle)
         Form_Display.ListView1.Items(0).Selected = True
 
-        TestData.Click(Form_Display.PrevButton)
+        TestData.Click(Form_Display.AddWorkerButton)
         Assert.True(TestData.WaitFor(Function() Running("Wide") = 4))
-        TestData.Click(Form_Display.NextButton)
-        TestData.Click(Form_Display.NextButton)
+        TestData.Click(Form_Display.RemoveWorkerButton)
+        TestData.Click(Form_Display.RemoveWorkerButton)
         Assert.Equal(CShort(2), OpenInstances.OpenSessions(0).Workers)
         Assert.True(TestData.WaitFor(Function() Running("Wide") = 2))
         GStats.UpdateStats(Form_Display.ListView1)
