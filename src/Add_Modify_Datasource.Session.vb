@@ -182,7 +182,7 @@ Partial Public Class Add_Modify_Datasource
                     System.IO.Directory.Move(Application.StartupPath & "\Queues\" & c_Session.Name, Application.StartupPath & "\Queues\" & SessionName.Text)
                 End If
             Else
-                'Add the new sesstion to the session manager - This saves to Active Sessions.Xml
+                'Add the new sesstion to the session manager - This saves to Sessions.xml
                 SessionManager.AddSession(c_Session)
 
                 'Create a working directory for this session
@@ -249,7 +249,7 @@ Partial Public Class Add_Modify_Datasource
     Public Function LoadSession(ByVal s_SessionName As String)
         Try
 
-            'Loads the session information from the Active Session file.
+            'Loads the session information from Sessions.xml.
             Dim lngCtr As Long
             Dim s_IP(3) As String
 
